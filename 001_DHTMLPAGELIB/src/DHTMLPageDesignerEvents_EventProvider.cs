@@ -30,6 +30,20 @@ namespace DHTMLPAGELIB
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)container;
 		}
 
+        private void Finalize()
+        {
+            lock(this)
+            {
+                if(null != m_ConnectionPoint)
+                {
+                    // DHTMLPageDesignerEvents_Event has no event, so no sink is ever listed to unadvise.
+                    Marshal.ReleaseComObject(m_ConnectionPoint);
+                    m_ConnectionPoint = null;
+                    m_aEventSinkHelpers = null;
+                }
+            }
+        }
+
 		public void Dispose()
 		{
 			Finalize();

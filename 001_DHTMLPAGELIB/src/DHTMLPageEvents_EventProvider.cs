@@ -117,6 +117,16 @@ namespace DHTMLPAGELIB
                 }
             }
         }
+        event DHTMLPageEvents_LoadEventHandler DHTMLPageEvents_Event.Load
+        {
+            add { add_Load(value); }
+            remove { remove_Load(value); }
+        }
+        event DHTMLPageEvents_UnloadEventHandler DHTMLPageEvents_Event.Unload
+        {
+            add { add_Unload(value); }
+            remove { remove_Unload(value); }
+        }
         /// <summary>
         /// The container must implement UCOMIConnectionPointContainer, otherwise this cast throws
         /// InvalidCastException.
@@ -125,6 +135,28 @@ namespace DHTMLPAGELIB
 		{
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)container;
 		}
+
+        private void Finalize()
+        {
+            lock(this)
+            {
+                if(null != m_ConnectionPoint)
+                {
+                    int index = 0;
+                    int count = m_aEventSinkHelpers.Count;
+                    DHTMLPageEvents_SinkHelper helper;
+                    while(index < count)
+                    {
+                        helper = (DHTMLPageEvents_SinkHelper)m_aEventSinkHelpers[index];
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                        ++index;
+                    }
+                    Marshal.ReleaseComObject(m_ConnectionPoint);
+                    m_ConnectionPoint = null;
+                    m_aEventSinkHelpers = null;
+                }
+            }
+        }
 
 		public void Dispose()
 		{

@@ -1,0 +1,8 @@
+using System;
+
+namespace DHTMLPAGELIB 
+{
+	public interface DHTMLPageDesignerEvents_Event
+	{
+	}
+}

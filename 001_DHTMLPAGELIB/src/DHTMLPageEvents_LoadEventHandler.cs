@@ -1,0 +1,6 @@
+using System;
+
+namespace DHTMLPAGELIB 
+{
+	public delegate void DHTMLPageEvents_LoadEventHandler();
+}
