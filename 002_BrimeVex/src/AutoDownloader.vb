@@ -640,6 +640,59 @@ Public Class AutoDownloader
         TotalToDownload = TotalToDownload + ADLlinks.Count
 
     End Sub
+    ''' <summary>
+    ''' Starts waiting rows (else rows to retry) while fewer than NumThreads tasks run and fewer than
+    ''' maxTasks were started. A new row whose URL was already visited is marked a duplicate and done.
+    ''' </summary>
+    Private Sub StartDLthread()
+        Dim lvu As New ListViewUpdater(ListViewDLMonitor)
+        Dim row, n As Integer
+        Dim isNew As Boolean
+        If ListViewDLMonitor.Items.Count < 1 Then Exit Sub
+        While CurrentTasks.Count < NumThreads And nt.N < maxTasks
+            row = FindNextNewTask()
+            isNew = row >= 0
+            If Not isNew Then row = FIndRetryTask()
+            If row < 0 Then Exit While
+            n = nt.N
+            nt.IncrementN()
+            With ListViewDLMonitor.Items(row)
+                dl(n) = New dlThread(n, .SubItems(2).Text, row)
+                dl(n).URL = .SubItems(4).Text
+                dl(n).LinkLabel = .Text
+                dl(n).Referer = .SubItems(12).Text
+                dl(n).AEXref = .SubItems(10).Text
+                dl(n).DLSite = mainForm.sh("TheRoot" & .SubItems(11).Text & System.IO.Path.DirectorySeparatorChar & .SubItems(1).Text)
+                dl(n).BuffSize = BufferSize
+                dl(n).MaxTries = RetryCount
+                lvu.UpdateRow(row, 17, n.ToString)
+                If isNew AndAlso NewURL(dl(n).URL) = False Then
+                    dl(n).DLDstatus = dlThread.DLstatus.DuplicateURL
+                    dl(n).DlDone = True
+                    lvu.UpdateRow(row, 3, "DuplicateURL", ImageIndex.Failed, Color.LightGray)
+                Else
+                    dl_t = New Threading.Thread(AddressOf dl(n).dlStart)
+                    dl(n).FilePath = AddFile(dl_t, .SubItems(5).Text)
+                    AddHandler dl(n).dlCompleted, AddressOf dlCompleted
+                    If dl(n).DldType = dlThread.DlType.ClipRTF Then dl_t.SetApartmentState(Threading.ApartmentState.STA)
+                    CurrentTasks(row) = dl_t
+                    lvu.UpdateRow(row, 3, "Started", ImageIndex.Active, Color.PaleGreen)
+                    dl_t.Start()
+                End If
+            End With
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Indexes into ImageList1 for a row's state.
+    ''' </summary>
+    Private Enum ImageIndex
+        Waiting
+        Active
+        Complete
+        Failed
+    End Enum
+
     Private Function FindNextNewTask() As Integer
         'this returns the row for ListviewdlMonitor for which the next task is
         Dim row As Integer

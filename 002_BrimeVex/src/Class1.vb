@@ -38,6 +38,10 @@ End Class
 Public Class ListViewItemComparer
     Implements IComparer
 
+    Public Enum ListViewColumnDataTypeSortOrder
+        SortByString
+    End Enum
+
     Private _Column As Integer
     Private _Numeric As Boolean = False
     Private _StopCompare As Boolean

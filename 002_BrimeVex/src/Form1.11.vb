@@ -14,7 +14,6 @@ Partial Public Class Form1
 #End Region
 
 
-    Public KeyWord As String
 
     ''' <summary>
     ''' Moves every queued item from the three lists into a new AutoDownloader and empties the
@@ -617,7 +616,7 @@ ConfirmSelection:
         Me.ps.Link_Label = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
         Me.ps.OriginalFileName = System.IO.Path.GetFileName(Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(1).Text)
 
-        MsgBox(Me.ps.Sol(PathSolver.Auto_Action.AutoClip, Me.TheSite))
+        MsgBox(Me.ps(PathSolver.Auto_Action.AutoClip, Me.TheSite))
     End Sub
 
     Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -651,7 +650,7 @@ ConfirmSelection:
         Me.ps.Link_Label = Me.LExplorer.ListViewDL.SelectedItems(0).SubItems(0).Text
         Me.ps.OriginalFileName = "filename from web"
 
-        MsgBox(Me.ps.Sol(PathSolver.Auto_Action.AutoExplorer, Me.TheSite))
+        MsgBox(Me.ps(PathSolver.Auto_Action.AutoExplorer, Me.TheSite))
     End Sub
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -683,7 +682,7 @@ ConfirmSelection:
         Me.ps.Link_Label = Me.LExplorer.ListViewAEX.SelectedItems(0).SubItems(0).Text
         Me.ps.OriginalFileName = System.IO.Path.GetFileName(Me.LExplorer.ListViewAEX.SelectedItems(0).SubItems(1).Text)
 
-        MsgBox(Me.ps.Sol(PathSolver.Auto_Action.AutoDownload, Me.TheSite))
+        MsgBox(Me.ps(PathSolver.Auto_Action.AutoDownload, Me.TheSite))
     End Sub
 
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

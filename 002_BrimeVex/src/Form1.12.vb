@@ -3,7 +3,6 @@ Imports System.Text.RegularExpressions
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public KeyWord As String
 
     Private Sub HighlightSource()
         If Doc Is Nothing Then
@@ -482,4 +481,43 @@ Partial Public Class Form1
         PanelMacro.Show()
         PanelMacro.BringToFront()
     End Sub
+    ''' <summary>
+    ''' Moves the mark to the next (forward) or previous &lt;A tag of the source after or before
+    ''' Position1; Position2 is the &lt;/A that follows it. Nothing found leaves everything as it is.
+    ''' </summary>
+    Private Sub MoveToAtag(ByVal forward As Boolean)
+        Dim src As String = SourceViewer.Text
+        Dim aIndex As Integer
+        If forward Then
+            If Position1 + 1 >= src.Length Then Exit Sub
+            aIndex = src.IndexOf("<A", Position1 + 1, StringComparison.OrdinalIgnoreCase)
+        Else
+            If Position1 < 1 Then Exit Sub
+            aIndex = src.LastIndexOf("<A", Math.Min(Position1 - 1, src.Length - 1), StringComparison.OrdinalIgnoreCase)
+        End If
+        If aIndex < 0 Then Exit Sub
+        Dim endIndex As Integer = src.IndexOf("</A", aIndex, StringComparison.OrdinalIgnoreCase)
+        If endIndex < 0 Then Exit Sub
+        Position1 = aIndex
+        Position2 = endIndex
+        Dim indexPoint As Point = SourceViewer.GetPositionFromCharIndex(Position1)
+        posX1 = indexPoint.X
+        posY1 = indexPoint.Y
+        indexPoint = SourceViewer.GetPositionFromCharIndex(Position2)
+        posX2 = indexPoint.X
+        posY2 = indexPoint.Y
+        SourceViewer.SelectionStart = Position1
+        SourceViewer.SelectionLength = Position2 - Position1
+        SourceViewer.ScrollToCaret()
+        If forward Then AtagForwardCount += 1 Else AtagBackwardCount += 1
+    End Sub
+
+    Private Sub ButtonNextAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MoveToAtag(True)
+    End Sub
+
+    Private Sub ButtonPrevAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MoveToAtag(False)
+    End Sub
+
 End Class

@@ -1,7 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public KeyWord As String
 
 #Region "Enum"
     ''' <summary>

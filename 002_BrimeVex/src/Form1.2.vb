@@ -52,18 +52,13 @@ Partial Public Class Form1
     ''' of them may touch a control.
     ''' </summary>
     Dim mySites As New Category
-    Dim sh As New SiteHandler
-    ''' <summary>
-    ''' With no As clause this field is typed Object, not String, so its uses are late-bound.
-    ''' </summary>
-    Dim KeyWord = "KeyWord" ' Will change with every dealing site.  Need to initialized at form load
-    Dim wp As New WebPage(WebPage.wpStatus.SiteDecoded)
-    Private aDemo As Boolean = False
+    Public KeyWord As String = "KeyWord" ' Will change with every dealing site.  Need to initialized at form load
+    Friend aDemo As Boolean = False
     Private Clipper As New TextClipper
     Private LExplorer As New LinkExplorer
     Private wpAccessed As Boolean = False
     Private TheSite As New Site
-    Private DefaultSite As New Site
+    Friend DefaultSite As New Site
     Private TheRoot As New Category     'this has to be here as the hashtable approach depends on works. 
     Private cp As New CurrentPage     'this stores the navigated pages data. (no need to rebind the webbrowser).
     Private KeyWordHash As New Hashtable
@@ -75,7 +70,7 @@ Partial Public Class Form1
 
     Dim SpecialComputer As Boolean = False
     Dim SoecialUser As Boolean = False
-    Dim SpecialEmail As Boolean = False
+    Friend SpecialEmail As Boolean = False
     ''' <summary>
     ''' Until Key and IV are assigned, this object uses randomly generated ones, so data it encrypts
     ''' cannot be decrypted by another instance.

@@ -19,8 +19,8 @@ Partial Public Class Form1
 
 #Region " Windows Form Designer generated code "
 
-    Private WithEvents wp As WebPage
-    Public WithEvents sh As SiteHandler
+    Private WithEvents wp As New WebPage(WebPage.wpStatus.SiteDecoded)
+    Public WithEvents sh As New SiteHandler
 #End Region
 
     ''' <summary>
@@ -540,6 +540,47 @@ Partial Public Class Form1
             StopClippingAsked = False
         End If
 
+    End Sub
+
+    Private Sub CopyData(ByVal FromStream As Stream, ByVal ToStream As Stream)
+        Dim buffer1(4095) As Byte
+        Dim num1 As Integer = FromStream.Read(buffer1, 0, buffer1.Length)
+        While num1 > 0
+            ToStream.Write(buffer1, 0, num1)
+            num1 = FromStream.Read(buffer1, 0, buffer1.Length)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' The reverse of the load: the old SiteTree.dat is kept as SiteTree_bkup(day of week).dat,
+    ''' then a new IV and the encrypted XML of mySites are written. Nothing is written when the
+    ''' load left early, so the real tree is never overwritten.
+    ''' </summary>
+    Public Sub FileMenuSaveSites_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileMenuSaveSites.Click
+        If sh.TreeTop Is Nothing Then Exit Sub
+        If File.Exists("SiteTree.dat") Then
+            File.Copy("SiteTree.dat", "SiteTree_bkup" & Today.DayOfWeek.ToString & ".dat", True)
+        End If
+        Rijndael.GenerateIV()
+        Dim fsSite As New FileStream("SiteTree.dat", FileMode.Create)
+        fsSite.Write(Rijndael.IV, 0, Rijndael.IV.Length)
+        Dim cswrite As New CryptoStream(fsSite, Rijndael.CreateEncryptor(), CryptoStreamMode.Write)
+        Dim ser As New XmlSerializer(GetType(Category))
+        ser.Serialize(cswrite, mySites)
+        cswrite.Close()
+        fsSite.Close()
+    End Sub
+
+    Private Sub ButtonTextHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim frmOnePageBrowser As New BrimeVex.OnePageBrowser
+        frmOnePageBrowser.PageToView = HomePath & "Help.htm#_textClipper"
+        frmOnePageBrowser.Show()
+    End Sub
+
+    Private Sub ButtonLinkHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim frmOnePageBrowser As New BrimeVex.OnePageBrowser
+        frmOnePageBrowser.PageToView = HomePath & "Help.htm#_linkExplorer"
+        frmOnePageBrowser.Show()
     End Sub
 
 End Class 'Form1

@@ -308,8 +308,8 @@ Partial Public Class Form1
         Dim req As PageRequest
 
         ' Any other status leaves req at its zero default.
-        If status = WebPage.Status.Complete Then req = PageRequest.WPGcompleteOK
-        If status = WebPage.Status.Cancelling Then req = PageRequest.WPGcompleteCancel
+        If status = WebPage.wpStatus.SiteDecoded Then req = PageRequest.WPGcompleteOK
+        If status = WebPage.wpStatus.RequestCancelled Then req = PageRequest.WPGcompleteCancel
 
         PageController(wp.URL, req)
     End Sub
@@ -733,6 +733,27 @@ Partial Public Class Form1
 
     Private Sub ButtonPasteLinks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Clipper.RichTextBox1.Paste()
+    End Sub
+
+    ''' <summary>
+    ''' A new keyword typed in the box is kept in KeyWordHash, in the box's list and in the default
+    ''' site's FavoriteLabels, with a FavoriteLinks slot so the two arrays keep one length.
+    ''' </summary>
+    Private Sub AddKeyWord()
+        Dim kw As String = ComboBoxKeyWord.Text
+        If kw Is Nothing OrElse kw = "" OrElse KeyWordHash.ContainsKey(kw) Then Exit Sub
+        KeyWordHash.Add(kw, "KeyWord")
+        ComboBoxKeyWord.Items.Add(kw)
+        If DefaultSite Is Nothing Then Exit Sub
+        Dim n As Integer = 0
+        If Not DefaultSite.FavoriteLabels Is Nothing Then n = DefaultSite.FavoriteLabels.Length
+        Dim labels(n) As String
+        Dim links(n) As String
+        If n > 0 Then DefaultSite.FavoriteLabels.CopyTo(labels, 0)
+        If Not DefaultSite.FavoriteLinks Is Nothing Then Array.Copy(DefaultSite.FavoriteLinks, links, Math.Min(n, DefaultSite.FavoriteLinks.Length))
+        labels(n) = kw
+        DefaultSite.FavoriteLabels = labels
+        DefaultSite.FavoriteLinks = links
     End Sub
 
 End Class

@@ -6,12 +6,11 @@ Partial Public Class Form1
 
 #End Region
 
-    Public KeyWord As String
 
     Private Sub ButtonSavePicture_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' Nothing is saved while ts.a is set. The picture handlers treat that state as thread1
+        ' Nothing is saved while ts.ThreadStarted is set. The picture handlers treat that state as thread1
         ' still running.
-        If ts.a = True Then Exit Sub
+        If ts.ThreadStarted = True Then Exit Sub
 
         Dim b As New Bitmap(Clipper.PictureBox1.Image)
 
@@ -293,9 +292,9 @@ Partial Public Class Form1
             MsgBox(ex.Message + " - while displying picture number")
         End Try
 
-        ' When the picture arrives while ts.a is still set, the flag is cleared and thread1 is
+        ' When the picture arrives while ts.ThreadStarted is still set, the flag is cleared and thread1 is
         ' aborted if it is still alive.
-        If ts.a = True Then
+        If ts.ThreadStarted = True Then
             ts.SetThreadStartOff()
             If thread1.IsAlive = True Then
                 Try
@@ -314,8 +313,8 @@ Partial Public Class Form1
         If TypeOf SrcLinkItems Is ArrayList = False Then Exit Sub
         If SrcLinkItems.Count < 1 Then Exit Sub
 
-        ' While ts.a is set, this click only stops thread1 and does not move to the next picture.
-        If ts.a = True Then
+        ' While ts.ThreadStarted is set, this click only stops thread1 and does not move to the next picture.
+        If ts.ThreadStarted = True Then
             Try
                 ts.SetThreadStartOff()
                 thread1.Abort()
@@ -337,7 +336,7 @@ Partial Public Class Form1
         If TypeOf SrcLinkItems Is ArrayList = False Then Exit Sub
         If SrcLinkItems.Count < 1 Then Exit Sub
 
-        If ts.a = True Then
+        If ts.ThreadStarted = True Then
             Try
                 ts.SetThreadStartOff()
                 thread1.Abort()
@@ -619,6 +618,14 @@ Partial Public Class Form1
         End If
 
         FillCount = 0
+    End Sub
+
+    Private Sub GetPictureFromWeb(ByVal url As String)
+        downLoader.URL = url
+        ts.SetThreadStartedOn()
+        thread1 = New Threading.Thread(AddressOf downLoader.GetPicture)
+        thread1.IsBackground = True
+        thread1.Start()
     End Sub
 
 End Class

@@ -206,7 +206,6 @@ Partial Public Class Form1
 
     ' these two fields are for keyword search used by wpg 
 
-    Public KeyWord As String    ' used for webpage.isMatchkeyword
     Public PageTitle As String  ' the title of an article for clipping 
 
     ''' <summary>

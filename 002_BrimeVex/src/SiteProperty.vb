@@ -276,6 +276,80 @@ Public Class SiteProperty
 
     End Sub
 
+    ''' <summary>
+    ''' The reverse of Load: every field goes back into the site, and with "use as default" ticked
+    ''' the save settings go into the default site too (the reverse of GetDefault).
+    ''' </summary>
+    Private Sub ButtonOK_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        theSite.ID = TextBoxSiteID.Text
+        theSite.TopFolder = TextBoxTopFolder.Text
+        theSite.AutoClip1stSubFolder = Combo1stClip.SelectedIndex
+        theSite.AutoClip2ndSubFolder = Combo2ndClip.SelectedIndex
+        theSite.AutoClip3rdSubFolder = Combo3rdClip.SelectedIndex
+        theSite.AutoDL1stSubFolder = Combo1stADL.SelectedIndex
+        theSite.AutoDL2ndSubFolder = Combo2ndADL.SelectedIndex
+        theSite.AutoDL3rdSubFolder = Combo3rdADL.SelectedIndex
+        theSite.AutoEX1stSubFolder = Combo1stADL.SelectedIndex
+        theSite.AutoEX2ndSubFolder = Combo2ndADL.SelectedIndex
+        theSite.AutoEX3rdSubFolder = Combo3rdADL.SelectedIndex
+        theSite.FileNamingClip = ComboFileNameClip.SelectedIndex
+        theSite.FileNamingADL = ComboFileNameADL.SelectedIndex
+        theSite.FileNamingAEX = ComboFileNameADL.SelectedIndex
+        theSite.DateFormat = ComboDateFormat.SelectedIndex
+        theSite.MinimumPictureWidth = CInt(Val(TextBoxPicMinW.Text))
+        theSite.MinimumPictureHeight = CInt(Val(TextBoxPicMinH.Text))
+
+        ' Each type is stored as an upper and a lower case pair, as Load reads them.
+        Dim types As New ArrayList
+        Dim boxes() As CheckBox = {CheckBoxJPG, CheckBoxGIF, CheckBoxHTM, CheckBoxBMP, CheckBoxAVI, CheckBoxWMV, CheckBoxRM, CheckBoxMPEG, CheckBoxQT, CheckBoxMP3, CheckBoxMP4, CheckBoxWAV}
+        For Each cb As CheckBox In boxes
+            If cb.Checked Then
+                types.Add(cb.Text.ToUpper)
+                types.Add(cb.Text.ToLower)
+            End If
+        Next
+        For Each fileType As String In TextBoxOtherFileTypes.Lines
+            If fileType.Trim.Length > 1 Then
+                If fileType.StartsWith(".") = False Then fileType = "." & fileType
+                types.Add(fileType.ToUpper)
+                types.Add(fileType.ToLower)
+            End If
+        Next
+        theSite.DownloadFifleType = types.ToArray(GetType(String))
+
+        Dim labels(ListView1.Items.Count - 1) As String
+        Dim links(ListView1.Items.Count - 1) As String
+        For index As Integer = 0 To ListView1.Items.Count - 1
+            labels(index) = ListView1.Items(index).Text
+            links(index) = ListView1.Items(index).SubItems(1).Text
+        Next
+        theSite.FavoriteLabels = labels
+        theSite.FavoriteLinks = links
+
+        Dim defaultSite As Site = mainForm.sh.Item(System.String.Concat("TheRoot", System.IO.Path.DirectorySeparatorChar, "DefaultSite"))
+        If CheckBoxDefault.Checked AndAlso defaultSite IsNot Nothing Then
+            defaultSite.AutoClip1stSubFolder = theSite.AutoClip1stSubFolder
+            defaultSite.AutoClip2ndSubFolder = theSite.AutoClip2ndSubFolder
+            defaultSite.AutoClip3rdSubFolder = theSite.AutoClip3rdSubFolder
+            defaultSite.AutoDL1stSubFolder = theSite.AutoDL1stSubFolder
+            defaultSite.AutoDL2ndSubFolder = theSite.AutoDL2ndSubFolder
+            defaultSite.AutoDL3rdSubFolder = theSite.AutoDL3rdSubFolder
+            defaultSite.AutoEX1stSubFolder = theSite.AutoEX1stSubFolder
+            defaultSite.AutoEX2ndSubFolder = theSite.AutoEX2ndSubFolder
+            defaultSite.AutoEX3rdSubFolder = theSite.AutoEX3rdSubFolder
+            defaultSite.DateFormat = theSite.DateFormat
+            defaultSite.DownloadFifleType = theSite.DownloadFifleType
+            defaultSite.FileNamingClip = theSite.FileNamingClip
+            defaultSite.FileNamingADL = theSite.FileNamingADL
+            defaultSite.FileNamingAEX = theSite.FileNamingAEX
+            defaultSite.MinimumPictureHeight = theSite.MinimumPictureHeight
+            defaultSite.MinimumPictureWidth = theSite.MinimumPictureWidth
+            defaultSite.TopFolder = theSite.TopFolder
+        End If
+        mainForm.RedrawTree()
+        Me.Hide()
+    End Sub
+
     Private Sub ButtonRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRemove.Click
         If ListView1.Items Is Nothing Then
             Return

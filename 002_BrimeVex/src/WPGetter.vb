@@ -45,7 +45,7 @@ Public Class WPGetter
     ''' Only finished or cancelled statuses reach listeners; others are dropped.
     ''' </summary>
     Public Sub wpStatusHandler(ByVal status As Integer)
-        If status = WebPage.wpStatus.DownLoadFinished Then
+        If status = WebPage.wpStatus.SiteDecoded Then
             RaiseEvent PageDownloaded(_URL, True)
         End If
         If status = WebPage.wpStatus.RequestCancelled Then

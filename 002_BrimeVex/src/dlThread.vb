@@ -419,11 +419,11 @@ Public Class dlThread
     End Sub
 
     ''' <summary>
-    ''' Only LinkExtracted and ErrorOccured end the task; any other status is ignored.
+    ''' Only SiteDecoded and RequestCancelled end the task; any other status is ignored.
     ''' </summary>
     Sub AEXwpStatusHandler(ByVal status As Integer)
         'Called whenever a wp event is triggered
-        If status = WebPage.wpStatus.LinkExtracted Then
+        If status = WebPage.wpStatus.SiteDecoded Then
             System.Diagnostics.Debug.WriteLine("_threadID: " & _threadID & "Site decoded")
             Dim Labels As New ArrayList
             Dim HREFs As New ArrayList
@@ -492,7 +492,7 @@ Public Class dlThread
             _dlStatus = DLstatus.Completed
             System.Diagnostics.Debug.WriteLine("_threadID: " & _threadID & " exitintg thread.")
             RaiseEvent dlCompleted(Me, New dlCompletedEventArgs(_threadID, _LVline, _dlType))
-        ElseIf status = WebPage.wpStatus.ErrorOccured Then
+        ElseIf status = WebPage.wpStatus.RequestCancelled Then
             _dlStatus = DLstatus.Failed
             System.Diagnostics.Debug.WriteLine("_threadID: " & _threadID & " exitintg from back door.")
             RaiseEvent dlCompleted(Me, New dlCompletedEventArgs(_threadID, _LVline, _dlType))
