@@ -47,57 +47,7 @@ Partial Public Class Form1
         PanelButtonBar.Visible = False
         PanelButtonBar.Hide()
 
-        If File.Exists("site.bin") = True Then
-            Dim sbinFile As New FileStream("site.bin", FileMode.Open)
-            ' The first Key.Length bytes of site.bin become the key. The same key later decrypts
-            ' both SiteTree.dat and License.dat.
-            Dim SiteIV(Rijndael.Key.Length - 1) As Byte
-            sbinFile.Read(SiteIV, 0, SiteIV.Length)
-            Rijndael.Key = SiteIV
-            sbinFile.Close()
-        Else
-            MsgBox("Cannot find 'site.bin' file.")
-            Exit Sub
-        End If
-
-        Try
-            Dim ser As New XmlSerializer(GetType(Category))
-            Dim fsSite As New FileStream("SiteTree.dat", FileMode.Open)
-            ' SiteTree.dat holds an IV prefix of IV.Length bytes, followed by the encrypted XML of
-            ' the Category tree. The IV has to be set before CreateDecryptor, because the
-            ' transform is built from the key and IV current at that call.
-            Dim SiteIV(Rijndael.IV.Length - 1) As Byte
-            fsSite.Read(SiteIV, 0, SiteIV.Length)
-            Rijndael.IV = SiteIV
-            Dim tform As ICryptoTransform
-            tform = Rijndael.CreateDecryptor()
-            Dim csread As New CryptoStream(fsSite, tform, CryptoStreamMode.Read)
-            ' The whole plaintext is copied into memory first. The stream is then rewound to 0, or
-            ' the deserializer would start reading at the end.
-            Dim ms As New MemoryStream()
-            Call CopyData(csread, ms)
-
-            ser = New XmlSerializer(GetType(Category))
-            ms.Seek(0, SeekOrigin.Begin)
-            mySites = CType(ser.Deserialize(ms), Category)
-            csread.Close()
-            ms.Close()
-            fsSite.Close()
-        Catch ex As Exception
-            ' Any failure here (missing file, wrong key, bad padding or malformed XML) shows the
-            ' restore steps and ends the process. A partly loaded tree is never used.
-            MsgBox("Cannot load 'site tree'. Error code: " + ex.Message)
-            MsgBox("Your site database is damaged. Please restore from the most recent backup." + vbCrLf + vbCrLf + _
-                   "1. Go to the installed directry that is " & HomePath + vbCrLf + _
-                   "2. Delete file named 'SiteTree.dat'." + vbCrLf + _
-                   "3. Rename the most recent 'SiteTree_bkupXXX.dat to 'SiteTree.dat." + vbCrLf + _
-                   "    where XXX is the day of the week." + vbCrLf + _
-                   "4. Restart the application.")
-
-            End
-        End Try
-
-        sh.TreeTop = mySites
+        If LoadSiteTree() = False Then Exit Sub
         TheRoot = sh.Category("TheRoot")
 
         ' An unset DateTime compares equal to Nothing, so the start date is stamped only on the
@@ -306,6 +256,65 @@ Partial Public Class Form1
 
 
     End Sub 'Form1_Load
+
+    ''' <summary>
+    ''' The start's load of the site tree: the key from site.bin, then SiteTree.dat decrypted into
+    ''' mySites and handed to sh. False when site.bin is missing.
+    ''' </summary>
+    Friend Function LoadSiteTree() As Boolean
+        If File.Exists("site.bin") = True Then
+            Dim sbinFile As New FileStream("site.bin", FileMode.Open)
+            ' The first Key.Length bytes of site.bin become the key. The same key later decrypts
+            ' both SiteTree.dat and License.dat.
+            Dim SiteIV(Rijndael.Key.Length - 1) As Byte
+            sbinFile.Read(SiteIV, 0, SiteIV.Length)
+            Rijndael.Key = SiteIV
+            sbinFile.Close()
+        Else
+            MsgBox("Cannot find 'site.bin' file.")
+            Return False
+        End If
+
+        Try
+            Dim ser As New XmlSerializer(GetType(Category))
+            Dim fsSite As New FileStream("SiteTree.dat", FileMode.Open)
+            ' SiteTree.dat holds an IV prefix of IV.Length bytes, followed by the encrypted XML of
+            ' the Category tree. The IV has to be set before CreateDecryptor, because the
+            ' transform is built from the key and IV current at that call.
+            Dim SiteIV(Rijndael.IV.Length - 1) As Byte
+            fsSite.Read(SiteIV, 0, SiteIV.Length)
+            Rijndael.IV = SiteIV
+            Dim tform As ICryptoTransform
+            tform = Rijndael.CreateDecryptor()
+            Dim csread As New CryptoStream(fsSite, tform, CryptoStreamMode.Read)
+            ' The whole plaintext is copied into memory first. The stream is then rewound to 0, or
+            ' the deserializer would start reading at the end.
+            Dim ms As New MemoryStream()
+            Call CopyData(csread, ms)
+
+            ser = New XmlSerializer(GetType(Category))
+            ms.Seek(0, SeekOrigin.Begin)
+            mySites = CType(ser.Deserialize(ms), Category)
+            csread.Close()
+            ms.Close()
+            fsSite.Close()
+        Catch ex As Exception
+            ' Any failure here (missing file, wrong key, bad padding or malformed XML) shows the
+            ' restore steps and ends the process. A partly loaded tree is never used.
+            MsgBox("Cannot load 'site tree'. Error code: " + ex.Message)
+            MsgBox("Your site database is damaged. Please restore from the most recent backup." + vbCrLf + vbCrLf + _
+                   "1. Go to the installed directry that is " & HomePath + vbCrLf + _
+                   "2. Delete file named 'SiteTree.dat'." + vbCrLf + _
+                   "3. Rename the most recent 'SiteTree_bkupXXX.dat to 'SiteTree.dat." + vbCrLf + _
+                   "    where XXX is the day of the week." + vbCrLf + _
+                   "4. Restart the application.")
+
+            End
+        End Try
+
+        sh.TreeTop = mySites
+        Return True
+    End Function
 
     ''' <summary>
     ''' The Clipper and LExplorer panels are hosted on this form's right-hand panels and start

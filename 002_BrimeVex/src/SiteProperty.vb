@@ -423,9 +423,9 @@ Public Class SiteProperty
                 ' image loads, so a missing image drops that sample from the rotation.
                 ACLSample = ACLSampleQue.Dequeue
                 Try
-                    ' HomePath must end with a path separator, because "images\" is appended
+                    ' HomePath must end with a path separator, because "images" and a separator are appended
                     ' directly.
-                    Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images\" & ACLSample & ".jpg")
+                    Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ACLSample & ".jpg")
                     ACLSampleQue.Enqueue(ACLSample)
                 Catch exp1
                     Debug.WriteLine("SampleImage not found = " & ACLSample)
@@ -433,7 +433,7 @@ Public Class SiteProperty
             Case "For Downloaded Files"
                 ADLSample = ADLSampleQue.Dequeue
                 Try
-                    Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images\" & ADLSample & ".jpg")
+                    Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ADLSample & ".jpg")
                     ADLSampleQue.Enqueue(ADLSample)
                 Catch exp2
                     Debug.WriteLine("SampleImage not found = " & ADLSample)
