@@ -14,4 +14,34 @@ Public Module TestData
         Directory.SetCurrentDirectory(folder)
         Return folder
     End Function
+
+    Private Const AnyMember As Reflection.BindingFlags = Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    ''' <summary>
+    ''' Calls a handler or method of the program that is not public, as its event would.
+    ''' </summary>
+    Public Function CallMember(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, AnyMember).Invoke(target, args)
+    End Function
+
+    Public Function GetMember(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, AnyMember).GetValue(target)
+    End Function
+
+    Public Sub SetMember(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, AnyMember).SetValue(target, value)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the message loop until done() holds (the browser's events arrive through it), at most
+    ''' timeoutMs milliseconds; returns done().
+    ''' </summary>
+    Public Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 10000) As Boolean
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(timeoutMs)
+        While Not done() AndAlso DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return done()
+    End Function
 End Module
