@@ -521,7 +521,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub ButtonOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOrganize.Click
+    Private Sub ButtonOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOrganize.Click, FileMenuOrganize.Click
         ' The organizer is refused when theVersion is Unspecified.
         If theVersion = theProduct.Unspecified Then
             MsgBox("This feature not available for this version")
