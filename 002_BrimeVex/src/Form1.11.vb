@@ -756,7 +756,7 @@ ConfirmSelection:
         End If
     End Sub
 
-    Private Sub ButtonViewSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewSource.Click
+    Private Sub ButtonViewSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewSource.Click, BtnViewSource.Click, ViewMenuViewSource.Click
         ' Source view needs a loaded document and no navigation in progress.
         If Doc Is Nothing Then Exit Sub
         If OnBrowsing Then Exit Sub

@@ -82,7 +82,7 @@ Partial Public Class Form1
         SourceViewer.SelectionLength = 1
     End Sub
 
-    Private Sub ButtonBackToBrowser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBackToBrowser.Click
+    Private Sub ButtonBackToBrowser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBackToBrowser.Click, BtnViewBrowser.Click, ViewMenuViewBrowser.Click
         ' Ignored while a page is loading, as in the other handlers guarded by OnBrowsing.
         If OnBrowsing Then Exit Sub
         SourceViewer.Visible = False
@@ -113,7 +113,7 @@ Partial Public Class Form1
         SearchBody()
     End Sub
 
-    Private Sub ButtonSearchInsource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearchInsource.Click
+    Private Sub ButtonSearchInsource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearchInsource.Click, BtnSearchInSource.Click, ViewMenuSearchInSource.Click
         If Doc Is Nothing Then Exit Sub
         If OnBrowsing Then Exit Sub
 
@@ -188,7 +188,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ButtonFindNextInSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFindNextInSource.Click
+    Private Sub ButtonFindNextInSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFindNextInSource.Click, BtnFindNext.Click
         If OnBrowsing Then Exit Sub
         If Doc Is Nothing Then Exit Sub
         If Doc.body.outerHTML Is Nothing Then Exit Sub
@@ -207,7 +207,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ButtonMarkAsSelectLinkFrom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMarkAsSelectLinkFrom.Click
+    Private Sub ButtonMarkAsSelectLinkFrom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMarkAsSelectLinkFrom.Click, BtnMarkAsFrom.Click
         If OnBrowsing Then Exit Sub
         indexPoint = New Point(posX1, posY1)
         selIndexStart = Position1
@@ -232,7 +232,7 @@ Partial Public Class Form1
         AtagBackwardCount = 0
     End Sub
 
-    Private Sub ButtonMarkAsSelectLinkTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMarkAsSelectLinkTo.Click
+    Private Sub ButtonMarkAsSelectLinkTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMarkAsSelectLinkTo.Click, BtnMarkAsTo.Click
         If OnBrowsing Then Exit Sub
         Dim indexPoint As New Point(posX2, posY2)
         selIndexEnd = Position2
@@ -253,7 +253,7 @@ Partial Public Class Form1
         Debug.WriteLine("Movement count for selection end = " & SelectionEndSAtagMoves)
     End Sub
 
-    Private Sub ButtonConfirmSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConfirmSelection.Click
+    Private Sub ButtonConfirmSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConfirmSelection.Click, BtnConfirmSelection.Click
 
         If OnBrowsing Then Exit Sub
         SourceViewer.SelectionStart = selIndexStart
@@ -266,7 +266,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ButtonUndoSelectedRanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUndoSelection.Click
+    Private Sub ButtonUndoSelectedRanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUndoSelection.Click, BtnUndoSelection.Click
         SelectedBodyHTML = Nothing
         SourceViewer.SelectionLength = 0
         SelectionStartString = Nothing
@@ -512,11 +512,11 @@ Partial Public Class Form1
         If forward Then AtagForwardCount += 1 Else AtagBackwardCount += 1
     End Sub
 
-    Private Sub ButtonNextAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonNextAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNextAS.Click, BtnToNextA.Click
         MoveToAtag(True)
     End Sub
 
-    Private Sub ButtonPrevAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonPrevAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrevAS.Click, BtnToPrevA.Click
         MoveToAtag(False)
     End Sub
 
