@@ -201,6 +201,14 @@ Partial Public Class Form1
             SourceViewer.SelectionLength = searchingWords.Length
             SourceViewer.ScrollToCaret()
             searchedIndex = CType(nextIndex, Integer)
+            Position1 = searchedIndex
+            Position2 = searchedIndex + searchingWords.Length
+            Dim indexPoint As Point = SourceViewer.GetPositionFromCharIndex(Position1)
+            posX1 = indexPoint.X
+            posY1 = indexPoint.Y
+            indexPoint = SourceViewer.GetPositionFromCharIndex(Position2)
+            posX2 = indexPoint.X
+            posY2 = indexPoint.Y
             ' Counts only successful advances. This number is stored as the FindNext value of the
             ' start or end mark.
             FindNextCount += 1
