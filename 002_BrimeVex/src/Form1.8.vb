@@ -679,6 +679,11 @@ Partial Public Class Form1
         locY = e.Y
     End Sub
 
+    Private Sub SourceViewer_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SourceViewer.MouseDown
+        posX = e.X
+        posY = e.Y
+    End Sub
+
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' A drag starts only while a mouse button is held.
         If e.Button = MouseButtons.None Then Exit Sub
@@ -754,6 +759,26 @@ Partial Public Class Form1
         labels(n) = kw
         DefaultSite.FavoriteLabels = labels
         DefaultSite.FavoriteLinks = links
+    End Sub
+
+    Private Sub ButtonKeyWord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonKeyWord.Click, BtnSetKeyWord.Click
+        If Not Doc Is Nothing Then
+            Dim selected As String = Doc.selection.createRange().text
+            If selected <> "" Then ComboBoxKeyWord.Text = selected
+        End If
+        KeyWord = ComboBoxKeyWord.Text
+        AddKeyWord()
+        KeywordChanged = True
+    End Sub
+
+    Private Sub ButtonClearKeyWord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClearKeyWord.Click, BtnClearKeyWord.Click
+        KeyWord = Nothing
+        ComboBoxKeyWord.Text = Nothing
+    End Sub
+
+    Private Sub ComboBoxKeyWord_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxKeyWord.SelectedIndexChanged
+        KeyWord = ComboBoxKeyWord.Text
+        KeywordChanged = True
     End Sub
 
 End Class
