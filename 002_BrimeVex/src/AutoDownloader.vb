@@ -416,9 +416,9 @@ Public Class AutoDownloader
                 ps.Link_Label = Me.ACLlabels(i).ToString
 
                 If ClipAsRTF = True Then
-                    ps.Extention = "rtf"
+                    ps.Extention = ".rtf"
                 Else
-                    ps.Extention = "htm"
+                    ps.Extention = ".htm"
                 End If
 
                 ps.ArticleTitle = Me.ACLlabels(i).ToString

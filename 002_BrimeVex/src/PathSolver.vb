@@ -130,7 +130,7 @@ Public Class PathSolver
             If ext Is Nothing Then
                 fnm = dir & nm
             Else
-                fnm = dir & nm & "." & ext
+                fnm = dir & nm & ext
             End If
 
             ' Probes name(1), name(2) and so on until no file exists, keeping the first
@@ -269,7 +269,7 @@ Public Class PathSolver
         ' = Nothing is also true for an empty string, so when all three levels add nothing the
         ' folder is "Temp".
         If sb = Nothing Then
-            sb = "Temp"
+            sb = "Temp" & Path.DirectorySeparatorChar
         End If
 
         Dim c() As Char, j, i As Integer
@@ -284,7 +284,7 @@ Public Class PathSolver
         c(j + 2) = ChrW(42)
         c(j + 3) = ChrW(13)
         c(j + 4) = ChrW(10)
-        c(j + 5) = ChrW(47)
+        c(j + 5) = If(Path.DirectorySeparatorChar = ChrW(47), ChrW(92), ChrW(47))
         c(j + 6) = ChrW(63)
         c(j + 7) = ChrW(126)
         c(j + 8) = ChrW(33)
