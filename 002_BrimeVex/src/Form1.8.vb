@@ -472,7 +472,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ButtonClip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClip.Click
+    Private Sub ButtonClip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClip.Click, BtnClip.Click
 
         If URLOnBrowser Is Nothing Then
             Exit Sub
@@ -644,7 +644,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ButtonDeleteToTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonDeleteToTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClipMenuDeletetoTOP.Click
         Dim pos As Integer
         Dim txt As String
         With Clipper
@@ -658,7 +658,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ButtonDeleteToEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonDeleteToEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClipMenuDeletetoEnd.Click
         Dim pos As Integer
         Dim txt As String
         With Clipper
@@ -727,7 +727,7 @@ Partial Public Class Form1
         ' A link must be selected in ListBox2, because its index is used to look up
         ' HyperLinkItems.
         Dim uri As Uri = New Uri(HyperLinkItems(Clipper.ListBox2.SelectedIndex).ToString)
-        d.SetData(DataFormats.Rtf, True, uri)
+        d.SetData(DataFormats.Rtf, True, uri.ToString)
         SetDataObject(d, True)
     End Sub
 

@@ -22,7 +22,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ButtonTextBold_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonTextBold_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatBold.Click
         Dim fnt As New Font(Clipper.RichTextBox1.Font, FontStyle.Bold)
 
         ' This replaces the selection's font with the form's font face at the scaled size. Styles
@@ -30,19 +30,19 @@ Partial Public Class Form1
         Clipper.RichTextBox1.SelectionFont = New Font(Me.Font.Name, Me.Font.Size * FontSizefactor, FontStyle.Bold, Me.Font.Unit)
     End Sub
 
-    Private Sub ButtonTextItalic_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonTextItalic_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatItalic.Click
         Dim fnt As New Font(Clipper.RichTextBox1.Font, FontStyle.Italic)
 
         Clipper.RichTextBox1.SelectionFont = New Font(Me.Font.Name, Me.Font.Size * FontSizefactor, FontStyle.Italic, Me.Font.Unit)
     End Sub
 
-    Private Sub ButtonTextULine_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonTextULine_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatUnderline.Click
         Dim fnt As New Font(Clipper.RichTextBox1.Font, FontStyle.Underline)
 
         Clipper.RichTextBox1.SelectionFont = New Font(Me.Font.Name, Me.Font.Size * FontSizefactor, FontStyle.Underline, Me.Font.Unit)
     End Sub
 
-    Private Sub ButtonTextLarger_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonTextLarger_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatLarger.Click
         ' The step is 8/7, about 1.143. Larger followed by Smaller returns to the same factor. For
         ' example, a form font of 8.25 becomes about 9.43 after one step.
         FontSizefactor = FontSizefactor * (1 + 1 / 7)
@@ -54,7 +54,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ButtonTextSmaller_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonTextSmaller_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatSmaller.Click
         FontSizefactor = FontSizefactor / (1 + 1 / 7)
         With Clipper.RichTextBox1
             .SelectAll()
@@ -63,7 +63,7 @@ Partial Public Class Form1
         End With
     End Sub
 
-    Private Sub ButtonFont_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonFont_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFont.Click
         With Clipper.FontDialog1
             .Font = Clipper.RichTextBox1.Font
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -141,7 +141,7 @@ Partial Public Class Form1
             Dim baseURL As New Uri(URLOnBrowser)
             Dim absoluteURL As Uri
             '----------------------- pick up source links --------------------
-            Dim src As String = "<img.+src\s*=\s*""(?<match>[^""]+)"""
+            Dim src As String = "<img.+?src\s*=\s*""(?<match>[^""]+)"""
             Dim r As New System.Text.RegularExpressions.Regex(src, _
                 System.Text.RegularExpressions.RegexOptions.IgnoreCase Or _
                 System.Text.RegularExpressions.RegexOptions.Compiled)
@@ -217,6 +217,18 @@ Partial Public Class Form1
 
         ' The clipper is cleared after saving, even if Cancel was chosen in either prompt.
         ButtonTextCancel_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Done ends the job the button was shown for: the clip is saved while clipping, and the Link
+    ''' Explorer is closed while exploring links.
+    ''' </summary>
+    Private Sub ButtonDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDone.Click
+        If OnClipping Then
+            ButtonTextDone_Click(sender, e)
+        ElseIf OnExplore Then
+            ButtonLinkDone_Click(sender, e)
+        End If
     End Sub
 
     Private Sub PasteIntoRTF_Click(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -1,5 +1,111 @@
+Imports System.Drawing
+
 Public Class ClipTests
     Private Shared ReadOnly Sep As String = Path.DirectorySeparatorChar
+
+    ''' <summary>
+    ''' A Form1 joined as at start (tree loaded, clip editor added, the default site chosen) showing
+    ''' a page from disk with two pictures over the 50x50 minimum (one a GIF), one under it and two
+    ''' links, one of them without text.
+    ''' </summary>
+    Private Shared Function FormOnPage() As Form1
+        Dim folder As String = NewWorkFolder()
+        For Each pic As String In New String() {"small.png:40", "big.png:300", "anim.gif:100"}
+            Dim p() As String = pic.Split(":"c)
+            Using b As New Bitmap(CInt(p(1)), 80)
+                b.Save(Path.Combine(folder, p(0)))
+            End Using
+        Next
+        File.WriteAllText(Path.Combine(folder, "page.html"), "<html><head><title>Clip Page</title></head><body>" & _
+            "<h1>Garden News</h1><p>Tomatoes grew well.</p><img src=""small.png""> <img src=""big.png""> " & _
+            "<img src=""anim.gif""> <a href=""other.html"">Other page</a> <a href=""x.html""></a></body></html>")
+        Dim f As New Form1
+        f.LoadSiteTree()
+        CallMember(f, "AddComponents")
+        f.HomePath = AppDomain.CurrentDomain.BaseDirectory & Sep
+        SetMember(f, "TheSite", f.sh("TheRoot/DefaultSite"))
+        ' GotPicture sets the picture through the picture box's handle.
+        Dim h As IntPtr = Clip(f).PictureBox1.Handle
+        Dim url As String = Path.Combine(folder, "page.html")
+        f.WebBrowser1.Navigate2(url)
+        Assert.True(PumpUntil(Function() url.Equals(GetMember(f, "URLOnBrowser"))))
+        Return f
+    End Function
+
+    Private Shared Function Clip(ByVal f As Form1) As TextClipper
+        Return CType(GetMember(f, "Clipper"), TextClipper)
+    End Function
+
+    Private Shared Sub OpenEditor(ByVal f As Form1, ByVal pictures As Boolean)
+        f.CheckBoxHTML.Checked = False
+        f.CheckBoxText.Checked = True
+        f.CheckBoxPictures.Checked = pictures
+        f.CheckBoxLinks.Checked = True
+        CallMember(f.BtnClip, "OnClick", EventArgs.Empty)
+        CallMember(f, "ButtonFileTypeSelectionDone_Click", f.ButtonFileTypeSelectionDone, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub ClipArticleFillsTheEditorWithTextPicturesOverTheMinimumAndLinksWithText()
+        Dim f As Form1 = FormOnPage()
+        OpenEditor(f, True)
+        Assert.Equal(f.sh("TheRoot/DefaultSite").DownloadFifleType, CType(GetMember(f, "_wp"), WebPage).DL_FileTypes.ToArray(GetType(String)))
+
+        Assert.True(PumpUntil(Function() Clip(f).LabelClippedPicture.Text.StartsWith("Picture 1 of 1 ready. W: 300")))
+        Assert.Equal(New Size(300, 80), Clip(f).PictureBox1.Image.Size)
+        Assert.StartsWith("Garden News", Clip(f).RichTextBox1.Text)
+        Assert.Equal(1, Clip(f).ListBox2.Items.Count)
+        Assert.Equal("Other page", Clip(f).ListBox2.Items(0))
+        Assert.True(CBool(GetMember(f, "OnClipping")))
+    End Sub
+
+    <Fact>
+    Public Sub ClippingMenuFormatsAndDeletesTheClip()
+        Dim f As Form1 = FormOnPage()
+        OpenEditor(f, False)
+        Dim rtb As RichTextBox = Clip(f).RichTextBox1
+
+        rtb.Select(0, 6)
+        f.ClipMenuFormatItalic.PerformClick()
+        Assert.True(rtb.SelectionFont.Italic)
+        f.ClipMenuFormatUnderline.PerformClick()
+        Assert.True(rtb.SelectionFont.Underline And Not rtb.SelectionFont.Italic)
+        f.ClipMenuFormatLarger.PerformClick()
+        rtb.Select(20, 5)
+        Assert.Equal(CDbl(f.Font.Size) * 8 / 7, CDbl(rtb.SelectionFont.Size), 2)
+        f.ClipMenuFormatSmaller.PerformClick()
+        rtb.Select(20, 5)
+        Assert.Equal(CDbl(f.Font.Size), CDbl(rtb.SelectionFont.Size), 2)
+
+        Dim text As String = rtb.Text
+        Dim pos As Integer = rtb.GetCharIndexFromPosition(New Point(0, 0))
+        f.ClipMenuDeletetoEnd.PerformClick()
+        Assert.Equal(text.Substring(0, pos), rtb.Text)
+        Assert.Equal(text, GetMember(f, "unDoText"))
+    End Sub
+
+    <Fact>
+    Public Sub DoneEndsTheJobItWasShownFor()
+        Dim f As Form1 = FormOnPage()
+        OpenEditor(f, False)
+        f.CheckBoxText.Checked = False
+        CallMember(f.ButtonDone, "OnClick", EventArgs.Empty)
+        Assert.False(CBool(GetMember(f, "OnClipping")))
+
+        CallMember(f, "ButtonExplorer_Click", f.ButtonExplorer, EventArgs.Empty)
+        Assert.True(CBool(GetMember(f, "OnExplore")))
+        CallMember(f.ButtonDone, "OnClick", EventArgs.Empty)
+        Assert.False(CBool(GetMember(f, "OnExplore")))
+    End Sub
+
+    <Fact>
+    Public Sub ClipIsSavedUnderTheSiteFolderNamedByItsFirstLine()
+        Dim f As Form1 = FormOnPage()
+        OpenEditor(f, False)
+        CallMember(f, "GetClipFilePath", ".rtf")
+        Assert.Equal("Clips" & Sep & "DefaultSite" & Sep & "Garden News.rtf", GetMember(f, "fPath"))
+        Assert.True(Directory.Exists(Path.Combine("Clips", "DefaultSite")))
+    End Sub
 
     Private Shared Function NewSite(ByVal top As String) As Site
         Dim st As New Site("News*Daily", "http://127.0.0.1:8107/a.html", "Default", "A")
