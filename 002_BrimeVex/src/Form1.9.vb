@@ -563,7 +563,7 @@ Partial Public Class Form1
         PanelLLBEntry.Hide()
     End Sub
 
-    Private Sub ButtonExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExplorer.Click
+    Private Sub ButtonExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExplorer.Click, BtnExplore.Click
         ' A click with no page loaded does nothing. A call with sender Nothing is allowed through
         ' and explores TheSite.URL instead of the browser's address.
         If URLOnBrowser Is Nothing AndAlso sender IsNot Nothing Then Exit Sub
