@@ -320,7 +320,7 @@ Public Class AutoDownloader
         '********loop thru the CurrentTasks hash to update the LV again******
         Dim ctentry As DictionaryEntry
         numDLing = 0
-        For Each ctentry In CurrentTasks
+        For Each ctentry In CurrentTasks.Clone
             aTask = ctentry.Value
             ' CurrentTasks maps a list row to its thread. A thread that is no longer running gives
             ' up its slot and its server reservation here, in case dlCompleted did not.

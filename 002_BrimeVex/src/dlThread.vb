@@ -655,6 +655,7 @@ Public Class dlThread
                         readDone = True
                         'create the stream data into an image
                         Try
+                            inStream.Position = 0
                             im = New System.Drawing.Bitmap(inStream)
                         Catch ex As Exception
                             System.Diagnostics.Debug.WriteLine(ex.Message & " from ms==>bmp")
