@@ -325,7 +325,7 @@ Partial Public Class Form1
                     CheckBoxMacroAEX.Checked = True
                 Case "AutoClip"
                     CheckBoxMacroACL.Checked = True
-                Case "AutoEXP"
+                Case "AutoExp"
                     CheckBoxMacroAEX.Checked = True
                 Case "AutoChase"
                     CheckBoxMacroACH.Checked = True
@@ -477,9 +477,8 @@ Partial Public Class Form1
                     cbMacro1TaskPerServer.Checked = .OneTaskPerServer
                     nudMacroBuffSize.Value = .BufferSize
                     nudMacroRetries.Value = .NumberOfRetries
-                    ' The keyword box is not loaded here, so saving writes whatever the box
-                    ' already holds into MacroKeyWord.
                     nudMacroThreads.Value = .NumberOfThreads
+                    TextBoxMacroKeyWord.Text = .MacroKeyWord
                 End With
             End If
         End With
@@ -488,6 +487,35 @@ Partial Public Class Form1
         PanelMacro.Visible = True
         PanelMacro.Show()
         PanelMacro.BringToFront()
+    End Sub
+
+    Private Sub ButtonMacroCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMacroCancel.Click
+        PanelMacro.Visible = False
+        PanelMacro.Hide()
+    End Sub
+
+    Private Sub ButtonMacroHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMacroHelp.Click
+        Dim frmOnePageBrowser As New BrimeVex.OnePageBrowser
+        frmOnePageBrowser.PageToView = HomePath & "Help.htm#_macro"
+        frmOnePageBrowser.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Chasing includes exploring, so ticking Auto-Chase ticks Auto-Explore, and unticking
+    ''' Auto-Explore unticks Auto-Chase.
+    ''' </summary>
+    Private Sub CheckBoxMacroACH_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxMacroACH.CheckedChanged
+        If Not CheckBoxMacroACH.Checked Then Exit Sub
+        If theVersion = theProduct.Standard Or theVersion = theProduct.Unspecified Then
+            MsgBox("Function is not installed on this version")
+            CheckBoxMacroACH.Checked = False
+            Exit Sub
+        End If
+        CheckBoxMacroAEX.Checked = True
+    End Sub
+
+    Private Sub CheckBoxMacroAEX_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxMacroAEX.CheckedChanged
+        If Not CheckBoxMacroAEX.Checked Then CheckBoxMacroACH.Checked = False
     End Sub
     ''' <summary>
     ''' Moves the mark to the next (forward) or previous &lt;A tag of the source after or before
