@@ -583,6 +583,33 @@ ConfirmSelection:
 
     End Sub
 
+    ''' <summary>
+    ''' Removes the selected macro (image 6) or quick link (image 3). Quick links follow the macros
+    ''' in the list, so the macro count is subtracted to find the link's index in both arrays.
+    ''' </summary>
+    Private Sub ContextMenuRemoveFavorite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuRemoveFavorite.Click
+        With LvMacroFavorites
+            If .SelectedIndices.Count > 0 Then
+                Dim i As Integer = .SelectedItems(0).Index
+                If .SelectedItems(0).ImageIndex = 6 Then
+                    Dim macros As New ArrayList(TheSite.Macros)
+                    macros.RemoveAt(i)
+                    TheSite.Macros = macros.ToArray(GetType(IC_Macro))
+                Else
+                    If Not TheSite.Macros Is Nothing Then i = i - TheSite.Macros.Length
+                    Dim links As New ArrayList(TheSite.FavoriteLinks)
+                    Dim labels As New ArrayList(TheSite.FavoriteLabels)
+                    links.RemoveAt(i)
+                    labels.RemoveAt(i)
+                    TheSite.FavoriteLinks = links.ToArray(GetType(String))
+                    TheSite.FavoriteLabels = labels.ToArray(GetType(String))
+                End If
+                .Items.Clear()
+                ShowFavoriteLinks()
+            End If
+        End With
+    End Sub
+
     Private Sub ListBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
 
     End Sub

@@ -521,6 +521,12 @@ Partial Public Class Form1
         End If
     End Sub 'SiteTreeView_AfterSelect
 
+    Private Sub SiteContextMenu_SetAs1st_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SiteContextMenu_SetAs1st.Click
+        ' The node last selected in the tree; its path below TheRoot is what ShowFirstPage opens.
+        FirstPage.FirstNodePath = node.FullPath
+        FirstPage.SaveFirstNodePth()
+    End Sub
+
 
     ''' <summary>
     ''' Asks once whether to stop an operation. StopClippingAsked makes any call made while the
@@ -578,6 +584,22 @@ Partial Public Class Form1
         ser.Serialize(cswrite, mySites)
         cswrite.Close()
         fsSite.Close()
+    End Sub
+
+    Private Sub ButtonHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonHelp.Click, HelpMenuHelp.Click, Button5.Click
+        Dim frmOnePageBrowser As New BrimeVex.OnePageBrowser
+        frmOnePageBrowser.PageToView = HomePath & "Help.htm"
+        frmOnePageBrowser.Show()
+    End Sub
+
+    Private Sub HelpMenuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpMenuAbout.Click
+        Dim About As New FormAbout
+        About.bossForm = Me
+        About.Expired = False
+        About.Version = theVersion.ToString
+        About.Licensee = Licensee
+        ' Not modal: OK only hides the form, which ends no modal loop under Mono.
+        About.Show()
     End Sub
 
     Private Sub ButtonTextHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs)

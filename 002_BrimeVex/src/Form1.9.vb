@@ -441,7 +441,7 @@ Partial Public Class Form1
         Refresh()
     End Sub
 
-    Private Sub ButtonExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExit.Click
+    Private Sub ButtonExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExit.Click, FileMenuExit.Click
         Termination()
 
     End Sub
@@ -521,7 +521,12 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub ButtonOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOrganize.Click
+    Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click, FileNemuAddSite.Click
+        ' The page shown becomes a site of the category last opened in the tree, or of TheRoot.
+        sh.AddSite(OpenedCat, ValidateNewSite())
+    End Sub
+
+    Private Sub ButtonOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOrganize.Click, FileMenuOrganize.Click
         ' The organizer is refused when theVersion is Unspecified.
         If theVersion = theProduct.Unspecified Then
             MsgBox("This feature not available for this version")
