@@ -56,6 +56,8 @@ Public Class SiteHandler
     Public Sub BuildSiteTreeView(ByVal top As Category, ByVal tv As TreeView)
         TreeTop = top
         tv.BeginUpdate()
+        ' Under Mono, clearing the selected node selects another one and raises AfterSelect.
+        tv.SelectedNode = Nothing
         tv.Nodes.Clear()
         AddNodes(top, tv.Nodes, "")
         tv.EndUpdate()
