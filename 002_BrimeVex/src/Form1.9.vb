@@ -453,7 +453,7 @@ Partial Public Class Form1
         Refresh()
     End Sub
 
-    Private Sub ButtonExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExit.Click
+    Private Sub ButtonExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExit.Click, FileMenuExit.Click
         Termination()
 
     End Sub
@@ -532,6 +532,11 @@ Partial Public Class Form1
         Return ns
 
     End Function
+
+    Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click, FileNemuAddSite.Click
+        ' The page shown becomes a site of the category last opened in the tree, or of TheRoot.
+        sh.AddSite(OpenedCat, ValidateNewSite())
+    End Sub
 
     Private Sub ButtonOrganize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOrganize.Click, FileMenuOrganize.Click
         ' The organizer is refused when theVersion is Unspecified.
