@@ -67,6 +67,7 @@ Public Class WebPage
         'Initialize...
         _pageHTML = Nothing : _uncommentedHTML = Nothing : _bodyHTML = Nothing : _bodyText = Nothing
         BaseRefURL = Nothing : BaseRefUri = Nothing
+        RequestCancelled = False
         ' In VB an empty string also equals Nothing, so an empty preset falls back to UTF-8 just
         ' as "Default" does.
         If _PresetEncoding = Nothing Or _PresetEncoding = "Default" Then

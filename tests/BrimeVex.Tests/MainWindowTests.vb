@@ -266,4 +266,18 @@ Public Class MainWindowTests
         Assert.True(about.OKButton.Visible)
         about.Close()
     End Sub
+
+    <Fact>
+    Public Sub APageIsFetchedAgainAfterAnEarlierRequestWasCancelled()
+        Dim page As String = Path.Combine(NewWorkFolder(), "page.htm")
+        File.WriteAllText(page, "<html><head><title>Again</title></head><body>text</body></html>")
+        Dim wp As New WebPage(WebPage.wpStatus.SiteDecoded)
+        Dim statuses As New ArrayList
+        AddHandler wp.WebAction, Sub(st As Integer) statuses.Add(st)
+        wp.URL = page
+        wp.RequestCancelled = True
+        wp.GetPage()
+        Assert.Equal(WebPage.wpStatus.SiteDecoded, statuses(statuses.Count - 1))
+        Assert.Equal("Again", wp.PageTitle)
+    End Sub
 End Class
