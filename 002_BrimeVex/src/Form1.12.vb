@@ -201,14 +201,7 @@ Partial Public Class Form1
             SourceViewer.SelectionLength = searchingWords.Length
             SourceViewer.ScrollToCaret()
             searchedIndex = CType(nextIndex, Integer)
-            Position1 = searchedIndex
-            Position2 = searchedIndex + searchingWords.Length
-            Dim indexPoint As Point = SourceViewer.GetPositionFromCharIndex(Position1)
-            posX1 = indexPoint.X
-            posY1 = indexPoint.Y
-            indexPoint = SourceViewer.GetPositionFromCharIndex(Position2)
-            posX2 = indexPoint.X
-            posY2 = indexPoint.Y
+            MarkPositions(searchedIndex, searchedIndex + searchingWords.Length)
             ' Counts only successful advances. This number is stored as the FindNext value of the
             ' start or end mark.
             FindNextCount += 1
@@ -534,18 +527,25 @@ Partial Public Class Form1
         If aIndex < 0 Then Exit Sub
         Dim endIndex As Integer = src.IndexOf("</A", aIndex, StringComparison.OrdinalIgnoreCase)
         If endIndex < 0 Then Exit Sub
-        Position1 = aIndex
-        Position2 = endIndex
+        MarkPositions(aIndex, endIndex)
+        SourceViewer.SelectionStart = Position1
+        SourceViewer.SelectionLength = Position2 - Position1
+        SourceViewer.ScrollToCaret()
+        If forward Then AtagForwardCount += 1 Else AtagBackwardCount += 1
+    End Sub
+
+    ''' <summary>
+    ''' Sets Position1/Position2 and their points posX1..posY2 as SearchBody does for a hit.
+    ''' </summary>
+    Private Sub MarkPositions(ByVal start As Integer, ByVal finish As Integer)
+        Position1 = start
+        Position2 = finish
         Dim indexPoint As Point = SourceViewer.GetPositionFromCharIndex(Position1)
         posX1 = indexPoint.X
         posY1 = indexPoint.Y
         indexPoint = SourceViewer.GetPositionFromCharIndex(Position2)
         posX2 = indexPoint.X
         posY2 = indexPoint.Y
-        SourceViewer.SelectionStart = Position1
-        SourceViewer.SelectionLength = Position2 - Position1
-        SourceViewer.ScrollToCaret()
-        If forward Then AtagForwardCount += 1 Else AtagBackwardCount += 1
     End Sub
 
     Private Sub ButtonNextAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNextAS.Click, BtnToNextA.Click
