@@ -26,7 +26,6 @@ Partial Class ACLThread
         Me.rtfBox.Name = "rtfBox"
         Me.rtfBox.Size = New System.Drawing.Size(48, 40)
         Me.rtfBox.TabIndex = 0
-        Me.rtfBox.Text = "rtfBox"
         '
         'ACLThread
         '

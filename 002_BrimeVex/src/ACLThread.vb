@@ -58,7 +58,7 @@ Public Class ACLThread
                 Try
                     ' Clipboard calls need an STA thread, so this handler must run on the
                     ' form's UI thread.
-                    FiledataObj.SetData(DataFormats.Rtf, True, uriObj)
+                    FiledataObj.SetData(DataFormats.Rtf, True, uriObj.ToString)
                     Clipboard.SetDataObject(FiledataObj, False)   'copy to clipboard
                     ' Paste inserts whatever the clipboard holds now, so each SetDataObject
                     ' must come just before its Paste.

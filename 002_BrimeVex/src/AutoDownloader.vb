@@ -118,6 +118,8 @@ Public Class AutoDownloader
         ' Centres this form over the main form.
         Me.Top = mainForm.Top + (mainForm.Height / 2) - (Me.Height / 2)
         Me.Left = mainForm.Left + (mainForm.Width / 2) - (Me.Width / 2)
+        ' The values given for a macro run, kept before ValueChanged below overwrites the fields.
+        Dim macroBufferSize As Integer = BufferSize, macroRetryCount As Integer = RetryCount
         'set download parameters
         NumericUpDown1.Value = ParamSettings.BufferSize
         ' Setting Value outside a control's range throws, so stored settings must lie within
@@ -128,8 +130,8 @@ Public Class AutoDownloader
         ' A macro run uses the values it was given instead of the stored ones, and starts at once
         ' below.
         If Execmacro = True Then
-            NumericUpDown1.Value = BufferSize
-            NumericUpDown2.Value = RetryCount
+            NumericUpDown1.Value = macroBufferSize
+            NumericUpDown2.Value = macroRetryCount
             NumericUpDown3.Value = NumThreads
             CheckBox1.Checked = OneTaskPSV
         Else

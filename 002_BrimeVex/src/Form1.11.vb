@@ -343,8 +343,8 @@ ConfirmSelection:
         ' 7 is No. The keyword set for the macro is cleared again.
         If aReply = 7 Then
             Me.OnMacro = False
-            Me.KeyWord = Nothing
             Me.ComboBoxKeyWord.Text = Nothing
+            Me.KeyWord = Nothing
             Exit Sub
         End If
 
@@ -642,6 +642,7 @@ ConfirmSelection:
         Me.ps.Key_Word = Me.KeyWord
         Me.ps.Link_Label = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
         Me.ps.OriginalFileName = System.IO.Path.GetFileName(Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(1).Text)
+        If Me.LExplorer.RB_RTF.Checked Then Me.ps.Extention = ".rtf" Else Me.ps.Extention = ".htm"
 
         MsgBox(Me.ps(PathSolver.Auto_Action.AutoClip, Me.TheSite))
     End Sub

@@ -677,6 +677,7 @@ Partial Public Class Form1
     Private Sub RichTextBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         locX = e.X
         locY = e.Y
+        Clipper.RichTextBox1.Focus()
     End Sub
 
     Private Sub SourceViewer_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SourceViewer.MouseDown
@@ -772,8 +773,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ButtonClearKeyWord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClearKeyWord.Click, BtnClearKeyWord.Click
-        KeyWord = Nothing
         ComboBoxKeyWord.Text = Nothing
+        KeyWord = Nothing
     End Sub
 
     Private Sub ComboBoxKeyWord_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxKeyWord.SelectedIndexChanged

@@ -55,6 +55,7 @@ Public Class FormAbout
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         ' Hide keeps this instance alive, and Load runs only on the first show, so later changes
         ' to Expired or Licensee are not redrawn.
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
     End Sub
 
@@ -65,6 +66,7 @@ Public Class FormAbout
         inst.PageToView = "http://www.samplesoftware.example/BrimeVex/download1.htm"
         inst.ShowDialog()
         ' This runs only after the browser dialog closes, since ShowDialog blocks.
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
 
     End Sub

@@ -73,6 +73,7 @@ Partial Public Class KeywordAlert
             Else
 
                 ConfirmedKeyword = ComboBox1.Text
+                Me.DialogResult = DialogResult.OK
                 ' The form is hidden rather than closed, so the caller can still read
                 ' ConfirmedKeyword afterwards.
                 Me.Hide()
@@ -91,6 +92,7 @@ Partial Public Class KeywordAlert
             Else
 
                 ConfirmedKeyword = TextBox1.Text
+                Me.DialogResult = DialogResult.OK
                 Me.Hide()
 
             End If

@@ -107,6 +107,7 @@ Partial Public Class Licenser
         ' Button1 also only hides the form, so "Cancel" in Version is what separates a cancel from
         ' an agreement. Hide keeps the form and its fields for the caller to read.
         Version = "Cancel"
+        DialogResult = DialogResult.Cancel
         Hide()
     End Sub
 
@@ -151,6 +152,7 @@ Partial Public Class Licenser
     ''' This only hides the form, so Version keeps the value the caller set.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        DialogResult = DialogResult.OK
         Hide()
     End Sub
 End Class

@@ -347,6 +347,7 @@ Public Class SiteProperty
             defaultSite.TopFolder = theSite.TopFolder
         End If
         mainForm.RedrawTree()
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
     End Sub
 
@@ -374,6 +375,7 @@ Public Class SiteProperty
 
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         ' Hides the form without closing or disposing it.
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
     End Sub
 

@@ -729,7 +729,6 @@ Public Class dlThread
             End Try
             retryCount += 1
         Loop While success = False And retryCount <= _maxTries * 2
-        _bytesDLD += iBytesRead
         ' Speed is bytes per second since beginTime. With no elapsed time the Double division
         ' gives infinity instead of throwing.
         _Dlspeed = _bytesDLD / DateTime.Now.Subtract(beginTime).TotalSeconds
@@ -795,7 +794,6 @@ Public Class dlThread
             End Try
             retryCount += 1
         Loop While success = False And retryCount <= _maxTries * 2
-        _bytesDLD += iBytesRead
         _Dlspeed = _bytesDLD / DateTime.Now.Subtract(beginTime).TotalSeconds
         While iBytesRead > 0 Or _bytesDLD < _fileSize And retryCount < _maxTries * 2
             If iBytesRead > 0 Then

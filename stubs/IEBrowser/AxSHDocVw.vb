@@ -140,21 +140,35 @@ Namespace AxSHDocVw
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
+        ''' <summary>
+        ''' An address that is not a URL (empty, or one Uri can't parse) is not navigated to: the page shown
+        ''' and LocationURL stay, and the reason goes to StatusText.
+        ''' </summary>
         Private Sub Start(address As String, addToHistory As Boolean)
-            [Stop]()
-            Dim generation = Volatile.Read(_generation)
+            address = If(address, "")
             Dim current = SynchronizationContext.Current
             _context = If(TypeOf current Is WindowsFormsSynchronizationContext, current, Nothing)
+            Dim page As Uri
+            Try
+                page = Loader.ToUri(address)
+            Catch ex As UriFormatException
+                Post(Volatile.Read(_generation), Sub()
+                                                      _StatusText = ex.Message
+                                                      RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent(ex.Message))
+                                                  End Sub)
+                Return
+            End Try
+            [Stop]()
+            Dim generation = Volatile.Read(_generation)
             Post(generation, Sub() RaiseEvent DownloadBegin(Me, EventArgs.Empty))
-            ThreadPool.QueueUserWorkItem(Sub(state) Load(If(address, ""), generation, addToHistory))
+            ThreadPool.QueueUserWorkItem(Sub(state) Load(address, page, generation, addToHistory))
         End Sub
 
         ' On a pool thread.
-        Private Sub Load(address As String, generation As Integer, addToHistory As Boolean)
+        Private Sub Load(address As String, page As Uri, generation As Integer, addToHistory As Boolean)
             Dim doc As HTMLDocumentClass
             Dim status As String
             Try
-                Dim page = Loader.ToUri(address)
                 Dim answered As Uri = Nothing
                 Dim contentType As String = Nothing
                 Dim bytes = Loader.Fetch(page, answered, contentType, Sub(r) _request = r)

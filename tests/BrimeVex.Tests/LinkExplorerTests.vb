@@ -220,6 +220,7 @@ Public Class LinkExplorerTests
             Assert.Contains("Article text.", File.ReadAllText(Row(adl, server.Root & "article.html").SubItems(5).Text))
             For Each name As String In New String() {"big.jpg", "pack.zip", "two.jpg"}
                 Assert.Equal(server.Files(name), File.ReadAllBytes(Row(adl, server.Root & name).SubItems(5).Text))
+                Assert.Equal(CStr(server.Files(name).Length), Row(adl, server.Root & name).SubItems(7).Text)
             Next
             Assert.Equal("200 150", Row(adl, server.Root & "big.jpg").SubItems(15).Text & " " & Row(adl, server.Root & "big.jpg").SubItems(16).Text)
             Assert.Equal("PictureTooSmall", Status(Row(adl, server.Root & "small.jpg")))
@@ -232,6 +233,59 @@ Public Class LinkExplorerTests
             saved.RetrieveParameters()
             Assert.Equal("1 4", saved.RetryCount & " " & saved.NumThreads)
             saved.RetryCount = 2 : saved.NumThreads = 6 : saved.SaveParameters()
+            adl.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WhereWillItBeSavedNamesTheRtfClipTheRunWritesWithThePageText()
+        Using server As PageServer = NewServer()
+            Dim f As Form1 = Explored(server)
+            Dim le As LinkExplorer = Explorer(f)
+            Check(le.ListView1, "An article")
+            CallMember(f, "ButtonToFavorites_Click", Nothing, Nothing)
+            le.RB_RTF.Checked = True
+            le.ListViewACL.Handle.ToString()
+            le.ListViewACL.Items(0).Selected = True
+            Dim said As New Collections.Generic.List(Of String)
+            Dim answer As Timer = Answering("MessageBoxForm", Sub(box)
+                                                                  said.Add(CStr(GetMember(box, "msgbox_text")))
+                                                                  box.DialogResult = DialogResult.OK
+                                                              End Sub)
+            CallMember(f, "MenuItem6_Click", Nothing, EventArgs.Empty)
+            Dim adl As AutoDownloader = GoDownloader(f)
+            Dim article As String = server.Root & "article.html"
+            CallMember(adl, "Button1_Click", Nothing, Nothing)
+            Assert.True(PumpUntil(Function() said.Count = 2, 30000))
+            answer.Stop()
+
+            Dim written As String = Row(adl, article).SubItems(5).Text
+            Assert.Equal("Completed", Status(Row(adl, article)))
+            Assert.Equal(Path.GetFullPath(written), Path.GetFullPath(said(0)))
+            Assert.Equal("An article.rtf", Path.GetFileName(written))
+            Dim clip As New RichTextBox
+            clip.LoadFile(written)
+            Assert.Contains("Article text.", clip.Text)
+            Assert.DoesNotContain("rtfBox", clip.Text)
+            adl.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AMacroRunUsesItsOwnBufferSizeAndRetries()
+        Using server As PageServer = NewServer()
+            Dim f As Form1 = Explored(server)
+            Check(Explorer(f).ListView1, "Zip pack")
+            CallMember(f, "ButtonToAutoDL_Click", Nothing, Nothing)
+            SetMember(f, "OnMacro", True)
+            SetMember(f, "MacroBufferSize", 8192)
+            SetMember(f, "MacroNumRetries", 5)
+            SetMember(f, "MacroNumThreads", 3)
+            Dim adl As AutoDownloader = GoDownloader(f)
+            adl.Timer1.Stop()
+            Assert.Equal("8192 5", adl.NumericUpDown1.Value & " " & adl.NumericUpDown2.Value)
+            Dim dl As dlThread = CType(GetMember(adl, "dl"), dlThread())(0)
+            Assert.Equal("8192 5", dl.BuffSize & " " & dl.MaxTries)
             adl.Close()
         End Using
     End Sub

@@ -57,6 +57,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub GoWithAnEmptyAddressStaysOnThePageAndTheNextGoOpensTheTypedOne()
+        Dim f As Form1 = NewMainWindow()
+        Dim a As String = Page("a.html", "Page A"), b As String = Page("b.html", "Page B")
+        Assert.True(Browse(f, a))
+
+        f.TextBoxSiteURL.Text = ""
+        CallMember(f, "ButtonGO_Click", f.ButtonGO, EventArgs.Empty)
+        Assert.True(PumpUntil(Function() f.StatusBar1.Text.StartsWith("Invalid URI")))
+        Assert.Equal(a, f.WebBrowser1.LocationURL)
+
+        f.TextBoxSiteURL.Text = b
+        CallMember(f, "ButtonGO_Click", f.ButtonGO, EventArgs.Empty)
+        Assert.True(Shown(f, b))
+    End Sub
+
+    <Fact>
     Public Sub SelectingASiteOpensItsPageAndListsItsMacrosThenQuickLinks()
         Dim f As Form1 = NewMainWindow()
         Dim a As String = Page("a.html", "Page A")

@@ -39,7 +39,7 @@ Public Class SiteSetupTests
     End Sub
 
     <Fact>
-    Public Sub KeywordAlertChoiceIsUsedInTheClipPath()
+    Public Sub KeywordAlertChoiceIsUsedInTheClipPathAndTheMainWindowWorksAfterIt()
         Dim folder As String = NewWorkFolder()
         Dim f As New Form1
         f.LoadSiteTree()
@@ -49,23 +49,26 @@ Public Class SiteSetupTests
         st.TopFolder = folder
         st.AutoClip1stSubFolder = SiteProperty.SubFolder.KeyWord
         SetMember(f, "TheSite", st)
+        ' Shown without its Load (the licence box, the first page), as the other tests join it.
+        f.GetType().GetEvent("Load").RemoveEventHandler(f, [Delegate].CreateDelegate(GetType(EventHandler), f, "Form1_Load"))
+        f.Show()
 
-        Dim alert As New KeywordAlert
-        alert.bossForm = f
-        alert.CurrentKeyword = f.KeyWord
-        alert.Show()
-        alert.ComboBox1.SelectedIndex = 1
-        alert.cbDontAsk.Checked = True
-        alert.Button1.PerformClick()
-        Assert.False(alert.Visible)
-        ' As CheckKeyWord takes the answer after its ShowDialog.
-        SetMember(f, "DontConfirmKeyword", alert.DontAsk)
-        f.KeyWord = alert.ConfirmedKeyword
-
-        ' "Don't ask" holds: this clip's CheckKeyWord asks nothing more.
+        Dim asked As Integer = 0
+        Dim answer As Timer = Answering("KeywordAlert", Sub(frm)
+                                                            Dim alert As KeywordAlert = CType(frm, KeywordAlert)
+                                                            asked += 1
+                                                            alert.ComboBox1.SelectedIndex = 1
+                                                            alert.cbDontAsk.Checked = True
+                                                            alert.Button1.PerformClick()
+                                                        End Sub)
         CallMember(f, "GetClipFilePath", ".rtf")
-        Dim clipPath As String = CStr(GetMember(f, "fPath"))
-        Assert.StartsWith(Path.Combine(folder, "Dogs"), clipPath)
+        Assert.StartsWith(Path.Combine(folder, "Dogs"), CStr(GetMember(f, "fPath")))
+        Assert.True(f.Enabled)
+        ' "Don't ask" holds: the next clip asks nothing more.
+        CallMember(f, "GetClipFilePath", ".rtf")
+        answer.Stop()
+        Assert.Equal(1, asked)
+        f.Hide()
     End Sub
 
     <Fact>

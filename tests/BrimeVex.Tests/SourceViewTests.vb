@@ -120,8 +120,7 @@ Public Class SourceViewTests
         Assert.True(CBool(GetMember(f, "KeywordChanged")))
 
         Click(f, "ButtonClearKeyWord_Click")
-        ' Emptying the box also unselects its item, so the pick handler may leave "" instead of Nothing.
-        Assert.True(String.IsNullOrEmpty(f.KeyWord))
+        Assert.Null(f.KeyWord)
         Assert.Equal("", f.ComboBoxKeyWord.Text)
     End Sub
 End Class

@@ -44,4 +44,19 @@ Public Module TestData
         End While
         Return done()
     End Function
+
+    ''' <summary>
+    ''' Answers modal windows from inside their loops, as a user would: every 100 ms, answer runs on
+    ''' each open form whose type is named typeName. The caller stops the timer returned.
+    ''' </summary>
+    Public Function Answering(ByVal typeName As String, ByVal answer As Action(Of Form)) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each frm As Form In New ArrayList(Application.OpenForms)
+                                   If frm.GetType().Name = typeName AndAlso frm.Visible Then answer(frm)
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 End Module
