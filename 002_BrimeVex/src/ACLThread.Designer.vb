@@ -24,7 +24,9 @@ Partial Class ACLThread
         '
         Me.rtfBox.Location = New System.Drawing.Point(0, 0)
         Me.rtfBox.Name = "rtfBox"
-        Me.rtfBox.Size = New System.Drawing.Size(48, 40)
+        ' Large enough that pasting an address never scrolls it: under Mono, scrolling a box of a
+        ' form made on a download thread can hang the X connection.
+        Me.rtfBox.Size = New System.Drawing.Size(1024, 768)
         Me.rtfBox.TabIndex = 0
         '
         'ACLThread
