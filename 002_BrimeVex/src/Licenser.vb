@@ -104,8 +104,9 @@ Partial Public Class Licenser
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' Button1 also only hides the form, so "Cancel" in Version is what separates a cancel from
-        ' an agreement. Hide keeps the form and its fields for the caller to read.
+        ' Button1 also ends the dialog and hides the form, and the caller reads Version, so "Cancel"
+        ' in Version is what separates a cancel from an agreement. Hide keeps the form and its
+        ' fields for the caller to read.
         Version = "Cancel"
         DialogResult = DialogResult.Cancel
         Hide()
@@ -149,7 +150,7 @@ Partial Public Class Licenser
         LicenseAgreement()
     End Sub
     ''' <summary>
-    ''' This only hides the form, so Version keeps the value the caller set.
+    ''' This ends the dialog and hides the form, so Version keeps the value the caller set.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         DialogResult = DialogResult.OK
