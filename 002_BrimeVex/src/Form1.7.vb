@@ -598,7 +598,7 @@ Partial Public Class Form1
         About.Expired = False
         About.Version = theVersion.ToString
         About.Licensee = Licensee
-        ' Not modal: OK only hides the form, which ends no modal loop under Mono.
+        ' Not modal: OK hides the form, and the main window stays usable meanwhile.
         About.Show()
     End Sub
 
