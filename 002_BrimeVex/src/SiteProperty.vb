@@ -155,14 +155,15 @@ Public Class SiteProperty
         Combo2ndADL.SelectedIndex = theSite.AutoDL2ndSubFolder
         Combo3rdADL.SelectedIndex = theSite.AutoDL3rdSubFolder
 
-        ' These three lines and the FileNamingAEX line below run after the AutoDL and
-        ' FileNamingADL values, so the ADL combos end up showing the AEX settings.
-        Combo1stADL.SelectedIndex = theSite.AutoEX1stSubFolder
-        Combo2ndADL.SelectedIndex = theSite.AutoEX2ndSubFolder
-        Combo3rdADL.SelectedIndex = theSite.AutoEX3rdSubFolder
+        ' The ADL combos stand for the AEX settings too, and show the AutoDL and FileNamingADL
+        ' values. Each Tag keeps the index shown, so OK changes an AEX setting only where its
+        ' combo was changed.
+        Combo1stADL.Tag = Combo1stADL.SelectedIndex
+        Combo2ndADL.Tag = Combo2ndADL.SelectedIndex
+        Combo3rdADL.Tag = Combo3rdADL.SelectedIndex
         ComboFileNameClip.SelectedIndex = theSite.FileNamingClip
         ComboFileNameADL.SelectedIndex = theSite.FileNamingADL
-        ComboFileNameADL.SelectedIndex = theSite.FileNamingAEX
+        ComboFileNameADL.Tag = ComboFileNameADL.SelectedIndex
         ComboDateFormat.SelectedIndex = theSite.DateFormat
 
         ' The designer checks JPG by default, so every box is cleared first and only the site's
@@ -289,12 +290,12 @@ Public Class SiteProperty
         theSite.AutoDL1stSubFolder = Combo1stADL.SelectedIndex
         theSite.AutoDL2ndSubFolder = Combo2ndADL.SelectedIndex
         theSite.AutoDL3rdSubFolder = Combo3rdADL.SelectedIndex
-        theSite.AutoEX1stSubFolder = Combo1stADL.SelectedIndex
-        theSite.AutoEX2ndSubFolder = Combo2ndADL.SelectedIndex
-        theSite.AutoEX3rdSubFolder = Combo3rdADL.SelectedIndex
+        If Combo1stADL.SelectedIndex <> Combo1stADL.Tag Then theSite.AutoEX1stSubFolder = Combo1stADL.SelectedIndex
+        If Combo2ndADL.SelectedIndex <> Combo2ndADL.Tag Then theSite.AutoEX2ndSubFolder = Combo2ndADL.SelectedIndex
+        If Combo3rdADL.SelectedIndex <> Combo3rdADL.Tag Then theSite.AutoEX3rdSubFolder = Combo3rdADL.SelectedIndex
         theSite.FileNamingClip = ComboFileNameClip.SelectedIndex
         theSite.FileNamingADL = ComboFileNameADL.SelectedIndex
-        theSite.FileNamingAEX = ComboFileNameADL.SelectedIndex
+        If ComboFileNameADL.SelectedIndex <> ComboFileNameADL.Tag Then theSite.FileNamingAEX = ComboFileNameADL.SelectedIndex
         theSite.DateFormat = ComboDateFormat.SelectedIndex
         theSite.MinimumPictureWidth = CInt(Val(TextBoxPicMinW.Text))
         theSite.MinimumPictureHeight = CInt(Val(TextBoxPicMinH.Text))
