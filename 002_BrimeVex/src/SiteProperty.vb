@@ -186,7 +186,7 @@ Public Class SiteProperty
         If theSite.DownloadFifleType IsNot Nothing Then
             Dim i As Integer
             ' Matching ignores case through ToUpper. Entries not matching a checkbox go to the
-            ' "Others" box, one per line.
+            ' "Others" box, one per line, and an upper and lower case pair shows once.
             For i = 0 To theSite.DownloadFifleType.Length - 1
                 If theSite.DownloadFifleType(i).ToUpper = ".JPG" Then
                     CheckBoxJPG.Checked = True
@@ -212,7 +212,7 @@ Public Class SiteProperty
                     CheckBoxMP4.Checked = True
                 ElseIf theSite.DownloadFifleType(i).ToUpper = ".WAV" Then
                     CheckBoxWAV.Checked = True
-                ElseIf i Mod 2 = 0 Then
+                ElseIf Array.IndexOf(TextBoxOtherFileTypes.Lines, theSite.DownloadFifleType(i).ToUpper) < 0 Then
                     TextBoxOtherFileTypes.AppendText(theSite.DownloadFifleType(i).ToUpper & vbCrLf)
                 End If
 
