@@ -422,22 +422,22 @@ Public Class SiteProperty
 
         Select Case ComboBoxSampleFor.Text
             Case "For Clipped Files"
-                ' Each call rotates the queue by one. The sample goes back on the tail only if its
-                ' image loads, so a missing image drops that sample from the rotation.
+                ' Each call rotates the queue by one. The sample goes back on the tail even if its
+                ' image is missing, so the queue never runs empty.
                 ACLSample = ACLSampleQue.Dequeue
+                ACLSampleQue.Enqueue(ACLSample)
                 Try
                     ' HomePath must end with a path separator, because "images" and a separator are appended
                     ' directly.
                     Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ACLSample & ".jpg")
-                    ACLSampleQue.Enqueue(ACLSample)
                 Catch exp1
                     Debug.WriteLine("SampleImage not found = " & ACLSample)
                 End Try
             Case "For Downloaded Files"
                 ADLSample = ADLSampleQue.Dequeue
+                ADLSampleQue.Enqueue(ADLSample)
                 Try
                     Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ADLSample & ".jpg")
-                    ADLSampleQue.Enqueue(ADLSample)
                 Catch exp2
                     Debug.WriteLine("SampleImage not found = " & ADLSample)
                 End Try
