@@ -431,6 +431,7 @@ Public Class SiteProperty
                     ' directly.
                     Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ACLSample & ".jpg")
                 Catch exp1
+                    Me.PictureBoxSample.Image = Nothing
                     Debug.WriteLine("SampleImage not found = " & ACLSample)
                 End Try
             Case "For Downloaded Files"
@@ -439,6 +440,7 @@ Public Class SiteProperty
                 Try
                     Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ADLSample & ".jpg")
                 Catch exp2
+                    Me.PictureBoxSample.Image = Nothing
                     Debug.WriteLine("SampleImage not found = " & ADLSample)
                 End Try
 
