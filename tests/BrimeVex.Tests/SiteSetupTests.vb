@@ -4,7 +4,7 @@ Public Class SiteSetupTests
         Dim folder As String = NewWorkFolder()
         Dim f As New Form1
         f.LoadSiteTree()
-        f.HomePath = AppDomain.CurrentDomain.BaseDirectory
+        f.HomePath = AppDomain.CurrentDomain.BaseDirectory & Path.DirectorySeparatorChar
         f.sh.AddSite(Nothing, New Site("Site2", "http://127.0.0.1:8110/b.html", "Default", "Page B"))
         f.theVersion = Form1.theProduct.Professional
         CallMember(f, "ButtonOrganize_Click", Nothing, Nothing)
@@ -36,6 +36,41 @@ Public Class SiteSetupTests
             Assert.Equal(SiteProperty.SubFolder.KeyWord, s.AutoClip1stSubFolder)
             Assert.Equal(New String() {".JPG", ".jpg", ".GIF", ".gif", ".XYZ", ".xyz"}, s.DownloadFifleType)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub SiteSetupShowsAndKeepsTheSitesOwnDownloadSettings()
+        Dim folder As String = NewWorkFolder()
+        Dim f As New Form1
+        f.LoadSiteTree()
+        ' The work folder has no images/, so no sample picture loads.
+        f.HomePath = folder & Path.DirectorySeparatorChar
+        Dim st As New Site("Site3", "http://127.0.0.1:8110/c.html", "Default", "Page C")
+        st.TopFolder = folder
+        st.AutoDL1stSubFolder = SiteProperty.SubFolder.Category
+        st.AutoEX1stSubFolder = SiteProperty.SubFolder.DateDate
+        st.FileNamingADL = SiteProperty.FIleNaming.LinkLabel
+        st.FileNamingAEX = SiteProperty.FIleNaming.KeyWord
+        st.DownloadFifleType = New String() {".JPG", ".ZIP"}
+        f.sh.AddSite(Nothing, st)
+
+        Dim sp As New SiteProperty
+        sp.mainForm = f
+        sp.SitePath = "TheRoot/Site3"
+        sp.Show()
+        Assert.Equal("Category", sp.Combo1stADL.Text)
+        Assert.Equal("Link label", sp.ComboFileNameADL.Text)
+        Assert.Equal(".ZIP" & vbCrLf, sp.TextBoxOtherFileTypes.Text)
+        ' Next goes on through the samples whose pictures are missing.
+        For i As Integer = 1 To 12
+            CallMember(sp, "LinkLabelNext_LinkClicked", Nothing, Nothing)
+        Next
+        sp.ButtonOK.PerformClick()
+        Assert.Equal(SiteProperty.SubFolder.Category, st.AutoDL1stSubFolder)
+        Assert.Equal(SiteProperty.SubFolder.DateDate, st.AutoEX1stSubFolder)
+        Assert.Equal(SiteProperty.FIleNaming.LinkLabel, st.FileNamingADL)
+        Assert.Equal(SiteProperty.FIleNaming.KeyWord, st.FileNamingAEX)
+        Assert.Equal(New String() {".JPG", ".jpg", ".ZIP", ".zip"}, st.DownloadFifleType)
     End Sub
 
     <Fact>
