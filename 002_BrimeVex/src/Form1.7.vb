@@ -376,7 +376,6 @@ Partial Public Class Form1
             AddHandler .ButtonSortByType.Click, AddressOf ButtonSortByType_Click
             AddHandler .ButtonDLAllFiles.Click, AddressOf ButtonDLAllFiles_Click
             AddHandler .ListView1.ColumnClick, AddressOf ListView1_ColumnClick
-            AddHandler .ListView1.SelectedIndexChanged, AddressOf ListView1_SelectedIndexChanged
             AddHandler .ListView1.MouseMove, AddressOf ListView1_MouseMove
             AddHandler .MenuItem1.Click, AddressOf MenuItem1_Click
             AddHandler .MenuItem5.Click, AddressOf MenuItem5_Click
@@ -399,7 +398,6 @@ Partial Public Class Form1
             AddHandler .MenuItemAutoChase.Click, AddressOf MenuItemAutoChase_Click
             AddHandler .MenuItemViewImage.Click, AddressOf MenuItemViewImage_Click
             AddHandler .ButtonLinkHelp.Click, AddressOf ButtonLinkHelp_Click
-            AddHandler .ButtonDLAllFiles.Click, AddressOf ButtonDLAllFiles_Click
         End With
 
     End Sub 'AddComponents
