@@ -422,7 +422,7 @@ Partial Public Class Form1
         Dim tempSite As Site = ValidateNewSite()
         TheSite = tempSite
 
-        LabelSiteID.Text = TheSite.Title
+        LabelSiteID.Text = TheSite.ID
         LvMacroFavorites.Items.Clear()
         Me.Refresh()
     End Sub
