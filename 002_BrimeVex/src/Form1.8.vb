@@ -262,6 +262,7 @@ Partial Public Class Form1
         If TextBoxPageEncoding.Text <> cp.Encoding Then
             wp.PresetEncoding = TextBoxPageEncoding.Text
         End If
+        RemoveHandler wp.WebAction, AddressOf GotPage
         AddHandler wp.WebAction, AddressOf GotPage
         wp.GetPage()
 
@@ -431,6 +432,11 @@ Partial Public Class Form1
             Exit Sub
         End If
 
+        If Not IsNumeric(TextBoxPicMinH.Text) OrElse Not IsNumeric(TextBoxPicMinW.Text) Then
+            MsgBox("Minimum picture size must be a number.", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+
         TheSite.DownloadFifleType = Nothing
         TheSite.DownloadFifleType = wp.DL_FileTypes.ToArray(GetType(String))
         ' The minimum sizes are read from the text boxes as integers.
@@ -556,12 +562,17 @@ Partial Public Class Form1
                 Dim j As Integer = 0
                 Dim i As Integer
                 For i = 0 To HyperLinkItems.Count - 1
-                    ' Only links with non-empty text are listed.
+                    ' Only links with non-empty text are listed, and both lists keep only those, so
+                    ' a list index is also the link's index.
                     If HyperLinkText(i).ToString <> "" Then
+                        HyperLinkItems(j) = HyperLinkItems(i)
+                        HyperLinkText(j) = HyperLinkText(i)
                         .ListBox2.Items.Add(HyperLinkText(j))
                         j += 1
                     End If
                 Next
+                HyperLinkItems.RemoveRange(j, HyperLinkItems.Count - j)
+                HyperLinkText.RemoveRange(j, HyperLinkText.Count - j)
             End If
 
         End With
@@ -732,8 +743,9 @@ Partial Public Class Form1
         Dim d As New DataObject()
         ' A link must be selected in ListBox2, because its index is used to look up
         ' HyperLinkItems.
+        If Clipper.ListBox2.SelectedIndex < 0 Then Exit Sub
         Dim uri As Uri = New Uri(HyperLinkItems(Clipper.ListBox2.SelectedIndex).ToString)
-        d.SetData(DataFormats.Rtf, True, uri.ToString)
+        d.SetData(DataFormats.Text, True, uri.ToString)
         SetDataObject(d, True)
     End Sub
 

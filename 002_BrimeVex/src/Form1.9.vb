@@ -402,7 +402,7 @@ Partial Public Class Form1
 
     Private Sub ListBox2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim frm As OnePageBrowser = New OnePageBrowser
-        If HyperLinkItems.Count > 1 Then
+        If HyperLinkItems.Count > 0 AndAlso Clipper.ListBox2.SelectedIndex >= 0 Then
             frm.PageToView = CStr(HyperLinkItems(Clipper.ListBox2.SelectedIndex))
             frm.Show()
         End If

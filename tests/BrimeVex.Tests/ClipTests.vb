@@ -6,7 +6,7 @@ Public Class ClipTests
     ''' <summary>
     ''' A Form1 joined as at start (tree loaded, clip editor added, the default site chosen) showing
     ''' a page from disk with two pictures over the 50x50 minimum (one a GIF), one under it and two
-    ''' links, one of them without text.
+    ''' links, the first of them without text.
     ''' </summary>
     Private Shared Function FormOnPage() As Form1
         Dim folder As String = NewWorkFolder()
@@ -18,7 +18,7 @@ Public Class ClipTests
         Next
         File.WriteAllText(Path.Combine(folder, "page.html"), "<html><head><title>Clip Page</title></head><body>" & _
             "<h1>Garden News</h1><p>Tomatoes grew well.</p><img src=""small.png""> <img src=""big.png""> " & _
-            "<img src=""anim.gif""> <a href=""other.html"">Other page</a> <a href=""x.html""></a></body></html>")
+            "<img src=""anim.gif""> <a href=""x.html""></a> <a href=""other.html"">Other page</a></body></html>")
         Dim f As New Form1
         f.LoadSiteTree()
         CallMember(f, "AddComponents")
@@ -57,6 +57,40 @@ Public Class ClipTests
         Assert.Equal(1, Clip(f).ListBox2.Items.Count)
         Assert.Equal("Other page", Clip(f).ListBox2.Items(0))
         Assert.True(CBool(GetMember(f, "OnClipping")))
+
+        ' With no link selected, Copy links and a double-click on the list do nothing.
+        CallMember(Clip(f).ButtonCopyLinks, "OnClick", EventArgs.Empty)
+        CallMember(Clip(f).ListBox2, "OnDoubleClick", EventArgs.Empty)
+        ' Copy links puts the selected link's address on the clipboard as text.
+        Clip(f).ListBox2.SelectedIndex = 0
+        CallMember(Clip(f).ButtonCopyLinks, "OnClick", EventArgs.Empty)
+        Assert.EndsWith("/other.html", Clipboard.GetText())
+
+        ' A clip of a page other than the one ready is fetched first; the main window hears of
+        ' each fetch once, however many were made.
+        Dim page As String = CStr(GetMember(f, "URLOnBrowser"))
+        Dim other As String = Path.GetFullPath("other.html")
+        File.WriteAllText(other, "<html><body>Other</body></html>")
+        CallMember(f, "PageController", other, Form1.PageRequest.TextClip)
+        CallMember(f, "PageController", page, Form1.PageRequest.TextClip)
+        Assert.Equal(page, GetMember(f, "URLReady"))
+        Assert.Single(CType(GetMember(GetMember(f, "_wp"), "WebActionEvent"), [Delegate]).GetInvocationList())
+    End Sub
+
+    <Fact>
+    Public Sub PictureSelectionRefusesAMinimumSizeThatIsNoNumber()
+        Dim f As Form1 = FormOnPage()
+        f.CheckBoxPictures.Checked = True
+        f.TextBoxPicMinH.Text = ""
+        Dim said As String = Nothing
+        Dim answer As Timer = Answering("MessageBoxForm", Sub(box)
+                                                              said = CStr(GetMember(box, "msgbox_text"))
+                                                              box.DialogResult = DialogResult.OK
+                                                          End Sub)
+        CallMember(f.ButtonPicselectionDone, "OnClick", EventArgs.Empty)
+        answer.Stop()
+        Assert.Equal("Minimum picture size must be a number.", said)
+        Assert.Equal(50, f.sh("TheRoot/DefaultSite").MinimumPictureHeight)
     End Sub
 
     <Fact>
