@@ -415,7 +415,7 @@ Partial Public Class Form1
         For i = 0 To linesqty - 1
             ' Lines with one non-space character or fewer are skipped.
             If OtherFileTypes.Lines(i).Trim.Length > 1 Then
-                Dim fileType As String = OtherFileTypes.Lines(i)
+                Dim fileType As String = OtherFileTypes.Lines(i).Trim
                 If fileType.StartsWith(".") = False Then
                     fileType = "." & fileType
                 End If
@@ -459,6 +459,7 @@ Partial Public Class Form1
                 PanelPicSelection.Visible = True
                 PanelPicSelection.Show()
             Else
+                OtherFileTypes.Clear()
                 For i = 0 To TheSite.DownloadFifleType.Length - 1
                     If TheSite.DownloadFifleType(i).ToUpper = ".JPG" Then
                         CheckBox1.Checked = True
@@ -615,7 +616,6 @@ Partial Public Class Form1
                 .PanelTextEditor.Hide()
                 .PanelPictureLinks.Hide()
 
-                .PanelTextEditor.Show()
                 WebBrowser1.Show()
             Else
                 .ButtonTextFlip.Text = "Show Web Page"

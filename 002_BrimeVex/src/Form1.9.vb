@@ -20,6 +20,7 @@ Partial Public Class Form1
         Catch ex As Exception
             MsgBox("Error saving: " & fPath)
         End Try
+        b.Dispose()
     End Sub
 
     Private Sub ButtonTextBold_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatBold.Click
