@@ -124,9 +124,9 @@ Partial Public Class Form1
 
         End If
 
-        ' The HTML file is written whenever its box is ticked. The RTF step above runs first and
-        ' may already have set fPath to the .rtf path.
-        If CheckBoxHTML.Checked Then
+        ' The HTML file is written only when both boxes are ticked. The RTF step above runs first
+        ' and may already have set fPath to the .rtf path.
+        If CheckBoxHTML.Checked AndAlso CheckBoxText.Checked Then
 
             Dim sb As New System.Text.StringBuilder
             sb.Append("<?xml version=""1.0"" encoding=""UTF-8""?>")

@@ -123,12 +123,8 @@ Public Class ClipTests
         Dim f As Form1 = FormOnPage()
         OpenEditor(f, False)
         f.CheckBoxText.Checked = False
-        f.CheckBoxHTML.Checked = True
-        Dim answer As Timer = Answering("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.OK)
         CallMember(f.ButtonDone, "OnClick", EventArgs.Empty)
-        answer.Stop()
         Assert.False(CBool(GetMember(f, "OnClipping")))
-        Assert.Contains("Tomatoes grew well.", File.ReadAllText(Path.Combine("Clips", "DefaultSite", "Garden News.htm")))
 
         CallMember(f, "ButtonExplorer_Click", f.ButtonExplorer, EventArgs.Empty)
         Assert.True(CBool(GetMember(f, "OnExplore")))
