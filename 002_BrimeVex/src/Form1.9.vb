@@ -20,6 +20,7 @@ Partial Public Class Form1
         Catch ex As Exception
             MsgBox("Error saving: " & fPath)
         End Try
+        b.Dispose()
     End Sub
 
     Private Sub ButtonTextBold_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ClipMenuFormatBold.Click
@@ -402,7 +403,7 @@ Partial Public Class Form1
 
     Private Sub ListBox2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim frm As OnePageBrowser = New OnePageBrowser
-        If HyperLinkItems.Count > 1 Then
+        If HyperLinkItems.Count > 0 AndAlso Clipper.ListBox2.SelectedIndex >= 0 Then
             frm.PageToView = CStr(HyperLinkItems(Clipper.ListBox2.SelectedIndex))
             frm.Show()
         End If
