@@ -360,7 +360,7 @@ Public Class WebPage
         Dim search_link_end As String = "</A\s*>"           'End of a link <A tag.
         Dim search_link_Href As String = "<a\s+.*href\s*=\s*[""|']?(?<match>[^""'>]+)[""'>]"
         Dim search_SRC_img As String = ".+<img.+src\s*=\s*""(?<match>[^""]+)"""
-        Dim search_JS_or_mailto As String = ".+JAVASCRIPT|mailto:"
+        Dim search_JS_or_mailto As String = ".*JAVASCRIPT|mailto:"
         Dim MyRegEx_start As New Regex(search_link_start, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Dim MyRegEx_end As New Regex(search_link_end, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Dim MyRegEx_Href As New Regex(search_link_Href, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
@@ -459,7 +459,7 @@ Public Class WebPage
                     Dim mtchJSmailto As Match = MyRegEx_JSmailto.Match(TempResult)
 
                     '6. Save values of href in an arraylist if an href does not begin with a hash mark.
-                    If pos <= 0 And Not mtchJSmailto.Success Then   'JSmailto mailto
+                    If pos <> 0 And Not mtchJSmailto.Success Then   'JSmailto mailto
                         ' Each accepted link adds exactly one entry to _HyperLinks, _linkHREFs and
                         ' _linkText, so the three lists stay index-aligned; every branch below
                         ' must keep adding one item to each.
@@ -490,7 +490,7 @@ Public Class WebPage
                             If mtchJS.Success Then tempHTML = mtchJS.Groups(1).Value
                         End If
                         _linkText.Add(ConvertSymbols(tempHTML))      'Add link text to the ArrayList
-                    End If       'Pos < 0 and not JS
+                    End If       'Pos <> 0 and not JS
                 End If           'Mymatchalltag.Success
             End If               'ialltag > iLastEndTag
         Next count               'loop for a series of links in the body

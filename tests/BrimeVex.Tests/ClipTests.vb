@@ -5,8 +5,8 @@ Public Class ClipTests
 
     ''' <summary>
     ''' A Form1 joined as at start (tree loaded, clip editor added, the default site chosen) showing
-    ''' a page from disk with two pictures over the 50x50 minimum (one a GIF), one under it and two
-    ''' links, one of them without text.
+    ''' a page from disk with two pictures over the 50x50 minimum (one a GIF), one under it and
+    ''' links: to pages (one with a fragment, one without text), to the page's top and to a script.
     ''' </summary>
     Private Shared Function FormOnPage() As Form1
         Dim folder As String = NewWorkFolder()
@@ -18,7 +18,8 @@ Public Class ClipTests
         Next
         File.WriteAllText(Path.Combine(folder, "page.html"), "<html><head><title>Clip Page</title></head><body>" & _
             "<h1>Garden News</h1><p>Tomatoes grew well.</p><img src=""small.png""> <img src=""big.png""> " & _
-            "<img src=""anim.gif""> <a href=""other.html"">Other page</a> <a href=""x.html""></a></body></html>")
+            "<img src=""anim.gif""> <a href=""other.html"">Other page</a> <a href=""#top"">Top</a> " & _
+            "<a href=""javascript:window.print()"">Print</a> <a href=""other.html#more"">More</a> <a href=""x.html""></a></body></html>")
         Dim f As New Form1
         f.LoadSiteTree()
         CallMember(f, "AddComponents")
@@ -54,8 +55,7 @@ Public Class ClipTests
         Assert.True(PumpUntil(Function() Clip(f).LabelClippedPicture.Text.StartsWith("Picture 1 of 1 ready. W: 300")))
         Assert.Equal(New Size(300, 80), Clip(f).PictureBox1.Image.Size)
         Assert.StartsWith("Garden News", Clip(f).RichTextBox1.Text)
-        Assert.Equal(1, Clip(f).ListBox2.Items.Count)
-        Assert.Equal("Other page", Clip(f).ListBox2.Items(0))
+        Assert.Equal(New Object() {"Other page", "More"}, (From item As Object In Clip(f).ListBox2.Items).ToArray())
         Assert.True(CBool(GetMember(f, "OnClipping")))
     End Sub
 
