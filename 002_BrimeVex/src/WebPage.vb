@@ -272,9 +272,10 @@ Public Class WebPage
         If _pageHTML = Nothing Then Return Nothing
 
         Dim encoder As Encoding
-        ' The value runs from "=" to the next double quote, so content="text/html;
-        ' charset=Shift_JIS" yields Shift_JIS; only the first match is used.
-        Dim pattern As String = "CHARSET\s*=\s*([^""]+)"""
+        ' The value runs from "=", or from a quote right after it, to the next quote, so
+        ' content="text/html; charset=Shift_JIS" and charset="Shift_JIS" both yield Shift_JIS;
+        ' only the first match is used.
+        Dim pattern As String = "CHARSET\s*=\s*[""']?([^""']+)[""']"
         Dim MyRegEx As New Regex(pattern, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Dim Matchdoc As Match = MyRegEx.Match(_pageHTML)
         If Matchdoc.Success Then
@@ -533,8 +534,9 @@ Public Class WebPage
         _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, tabspace + "<TD")
 
         'Clean up the html text.
+        ' Tags are removed before symbols are converted, so a decoded "<" in the text is kept.
+        _bodyText = ConvertSymbols(RemoveHTMLtags(_bodyHTML))
         _bodyHTML = ConvertSymbols(_bodyHTML)
-        _bodyText = RemoveHTMLtags(_bodyHTML)
         _webStatus = wpStatus.TextExtracted
     End Sub
 

@@ -242,6 +242,7 @@ Public Class LinkExplorerTests
         Using server As PageServer = NewServer()
             Dim f As Form1 = Explored(server)
             Dim le As LinkExplorer = Explorer(f)
+            server.Files("article.html") = Text.Encoding.GetEncoding("iso-8859-1").GetBytes(LinkExplorerTests.Article.Replace("<head>", "<head><meta charset=""iso-8859-1"">").Replace("Article text.", "Article text. Café: tea &lt; coffee."))
             Check(le.ListView1, "An article")
             CallMember(f, "ButtonToFavorites_Click", Nothing, Nothing)
             le.RB_RTF.Checked = True
@@ -265,7 +266,7 @@ Public Class LinkExplorerTests
             Assert.Equal("An article.rtf", Path.GetFileName(written))
             Dim clip As New RichTextBox
             clip.LoadFile(written)
-            Assert.Contains("Article text.", clip.Text)
+            Assert.Contains("Article text. Café: tea < coffee.", clip.Text)
             Assert.DoesNotContain("rtfBox", clip.Text)
             adl.Close()
         End Using
