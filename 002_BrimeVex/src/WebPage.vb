@@ -105,6 +105,7 @@ Public Class WebPage
             ' OrElse keeps encode_page.Equals from running when no charset was found. A declared
             ' encoding equal to the preset skips the second read.
             If _PageEncoding = Nothing OrElse encode_page.Equals(encode_preset) Then
+                FindBaseHref(_pageHTML)
                 PageDecoded = True
                 _PageTitle = GetTitle()
                 _webStatus = wpStatus.SiteDecoded
@@ -123,7 +124,7 @@ Public Class WebPage
                 If RequestCancelled Then
                     Exit Sub
                 Else        'Found a web site.
-                    ' After a re-read, a <base href> in the page replaces BaseURL and BaseUri,
+                    ' After either read, a <base href> in the page replaces BaseURL and BaseUri,
                     ' which later link resolution and the Referer use.
                     FindBaseHref(_pageHTML)
                     PageDecoded = True
@@ -301,7 +302,7 @@ Public Class WebPage
             ' Groups(1) is the named group "match", the only group in the pattern.
             BaseRefURL = mc.Groups(1).Value
             Debug.WriteLine("Base Ref = " + BaseRefURL)
-            BaseRefUri = New Uri(BaseRefURL)    'Must be absolute address, otherwise it throws an exception.
+            BaseRefUri = New Uri(BaseUri, BaseRefURL)    'A relative address is taken against the page address.
             'baseURL is used as Referer.  BaseRefURL is used in decide hyperlink URL based on BaseRef in HTML text.
             BaseURL = BaseRefURL
             BaseUri = BaseRefUri

@@ -310,7 +310,7 @@ Public Class LinkExplorerTests
 
     <Fact>
     Public Sub OnlyLinksOfTheSiteDownloadTypesAreTakenAsFiles()
-        Using server As New PageServer("types.html", "<html><body><img src=""f.gif""><a href=""a.jpg"">a</a> <a href=""b.Jpg"">b</a>" &
+        Using server As New PageServer("types.html", "<html><head><base href=""files/""></head><body><img src=""f.gif""><a href=""a.jpg"">a</a> <a href=""b.Jpg"">b</a>" &
                                        "<a href=""c.zip"">c</a> <a href=""d.html"">d</a></body></html>")
             Dim site As New Site("S", server.Root & "types.html", "Default", "S")
             site.DownloadFifleType = New String() {".jpg", " .zip", ".gif"}
@@ -318,7 +318,7 @@ Public Class LinkExplorerTests
             t.URL = site.URL : t.DLSite = site : t.AEXref = "3"
             t.AutoExplore()
             Assert.Equal(dlThread.DLstatus.Completed, t.DLDstatus)
-            Assert.Equal(New String() {"3 " & server.Root & "a.jpg", "3 " & server.Root & "c.zip", "3 " & server.Root & "f.gif"},
+            Assert.Equal(New String() {"3 " & server.Root & "files/a.jpg", "3 " & server.Root & "files/c.zip", "3 " & server.Root & "files/f.gif"},
                          (From found As ArrayList In t.NewFiles Select found(0) & " " & found(1)).ToArray())
         End Using
 
