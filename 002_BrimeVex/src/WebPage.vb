@@ -122,6 +122,8 @@ Public Class WebPage
                 End If
                 'Check the status of the web/file
                 If RequestCancelled Then
+                    _webStatus = wpStatus.RequestCancelled
+                    RaiseEvent WebAction(_webStatus)
                     Exit Sub
                 Else        'Found a web site.
                     ' After either read, a <base href> in the page replaces BaseURL and BaseUri,
@@ -176,7 +178,8 @@ Public Class WebPage
         i = 0 : j = 0
 
         ' Passes run while i <= 3: the third and fourth failed passes each ask the user, Cancel
-        ' sets RequestCancelled, and after the fourth the loop ends whatever the answer.
+        ' sets RequestCancelled, and after the fourth the loop ends whatever the answer, a page
+        ' not read counting as cancelled.
         While PageRead = False And i <= 3
             'Retry for several time until one connects to the web site
             While SiteResponded = False And j <= 3
@@ -192,8 +195,12 @@ Public Class WebPage
                     SiteResponded = True
                 Catch ex As System.Exception
                     Debug.WriteLine(ex.Message + "while getting (file) Resp from " + _URL)
+                    ' An error status carries a response that holds the connection until closed.
+                    If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
                     j = j + 1
                     'Failed to receive a response from the page.  Try again.
+                    ' A request that failed cannot be sent again, so each retry sends a new one.
+                    request = CType(Net.WebRequest.Create(_URL), HttpWebRequest)
                     request.Timeout = request.Timeout * 1
                 End Try
             End While
@@ -235,6 +242,8 @@ Public Class WebPage
         If SiteResponded And Not PageRead Then  'Terminate and exit
             MsgBox("Error reading from " + url)
             RequestCancelled = True     'Indicate a request has been canceled.
+        ElseIf Not PageRead Then    'No response even after the last Retry.
+            RequestCancelled = True
         End If
 
         'Close the open Web response and return the page.

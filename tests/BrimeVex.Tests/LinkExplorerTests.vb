@@ -332,6 +332,20 @@ Public Class LinkExplorerTests
     End Sub
 
     <Fact>
+    Public Sub APageThatNeverRespondsFailsItsTaskAfterTheLastRetry()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim url As String = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/page.html"
+        probe.Stop()
+        Dim t As New dlThread(0, "ExploreHTM", 0)
+        t.URL = url : t.DLSite = New Site("S", url, "Default", "S")
+        Dim answer As Timer = Answering("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Retry)
+        t.AutoExplore()
+        answer.Stop()
+        Assert.Equal(dlThread.DLstatus.Failed, t.DLDstatus)
+    End Sub
+
+    <Fact>
     Public Sub ALinkAlreadyVisitedIsQueuedOnceAndNotDownloadedTwice()
         Using server As PageServer = NewServer()
             NewWorkFolder()
