@@ -31,6 +31,8 @@ Public Class WPGetter
 
 
     Public Sub DownloadPage()
+        ' The handler is attached once however often a page is downloaded.
+        RemoveHandler wp.WebAction, AddressOf wpStatusHandler
         AddHandler wp.WebAction, AddressOf wpStatusHandler
         wp.PresetEncoding = _Encoding
         wp.URL = _URL

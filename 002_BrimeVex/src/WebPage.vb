@@ -258,6 +258,7 @@ Public Class WebPage
         Dim fr As StreamReader 'File reader to read from path
         ' The loop repeats only on IOException when the user picks Retry; any other exception
         ' cancels at once. A read that never succeeds returns Nothing.
+        SiteFound = False   'A page found by an earlier read does not end this loop.
         Do
             Try
                 fr = New StreamReader(path, encode) 'path is a string containing a file name
