@@ -890,10 +890,9 @@ Public Class WebPage
 
     Public ReadOnly Property LinkText() As ArrayList
         Get
-            ' _linkText starts as an empty list and ExtractLinks always replaces it, so this
-            ' getter returns the last extraction's text and extracts only after Dispose has
-            ' cleared it.
-            If _linkText Is Nothing Then
+            ' Like LinkHREFs, this extracts the current page's links on every read; only after
+            ' Dispose has cleared the list does it return Nothing.
+            If _linkText IsNot Nothing Then
                 _bodyHTML = Nothing
                 ExtractBody()           'Extract body section of _pageHTML and save it into_bodyHTML.
                 ExtractLinks()  'Private call
@@ -926,9 +925,9 @@ Public Class WebPage
 
     Public ReadOnly Property PageTitle() As String
         Get
-            GetTitle()
-            ' _PageTitle is set by GetPage or GetPageFromStream; storing the placeholder makes
-            ' later reads return it too.
+            _PageTitle = GetTitle()
+            ' The title is read again from the current page, so one assigned through PageHTML
+            ' counts too; the placeholder stands in only while the page has no title.
             If _PageTitle Is Nothing Then  'In case, no page title was found.
                 _PageTitle = "This web page has no title."
             End If
