@@ -987,6 +987,8 @@ Public Class WebPage
         End Get
         Set(ByVal Value As String)
             _pageHTML = Value
+            ' As after GetPage, a <base href> in the page replaces BaseURL and BaseUri.
+            FindBaseHref(_pageHTML)
         End Set
     End Property
 

@@ -5,18 +5,20 @@ Public Class ClipTests
 
     ''' <summary>
     ''' A Form1 joined as at start (tree loaded, clip editor added, the default site chosen) showing
-    ''' a page from disk with two pictures over the 50x50 minimum (one a GIF), one under it and
-    ''' links: to pages (one with a fragment, one without text), to the page's top and to a script.
+    ''' a page from disk whose base href names its pictures' folder, with two pictures over the 50x50
+    ''' minimum (one a GIF), one under it and links: to pages (one with a fragment, one without
+    ''' text), to the page's top and to a script.
     ''' </summary>
     Private Shared Function FormOnPage() As Form1
         Dim folder As String = NewWorkFolder()
+        Directory.CreateDirectory(Path.Combine(folder, "pics"))
         For Each pic As String In New String() {"small.png:40", "big.png:300", "anim.gif:100"}
             Dim p() As String = pic.Split(":"c)
             Using b As New Bitmap(CInt(p(1)), 80)
-                b.Save(Path.Combine(folder, p(0)))
+                b.Save(Path.Combine(folder, "pics", p(0)))
             End Using
         Next
-        File.WriteAllText(Path.Combine(folder, "page.html"), "<html><head><title>Clip Page</title></head><body>" & _
+        File.WriteAllText(Path.Combine(folder, "page.html"), "<html><head><title>Clip Page</title><base href=""pics/""></head><body>" & _
             "<h1>Garden News</h1><p>Tomatoes grew well.</p><img src=""small.png""> <img src=""big.png""> " & _
             "<img src=""anim.gif""> <a href=""other.html"">Other page</a> <a href=""#top"">Top</a> " & _
             "<a href=""javascript:window.print()"">Print</a> <a href=""other.html#more"">More</a> <a href=""x.html""></a></body></html>")
@@ -56,6 +58,7 @@ Public Class ClipTests
         Assert.Equal(New Size(300, 80), Clip(f).PictureBox1.Image.Size)
         Assert.StartsWith("Garden News", Clip(f).RichTextBox1.Text)
         Assert.Equal(New Object() {"Other page", "More"}, (From item As Object In Clip(f).ListBox2.Items).ToArray())
+        Assert.EndsWith("/pics/other.html", CStr(CType(GetMember(f, "HyperLinkItems"), ArrayList)(0)))
         Assert.True(CBool(GetMember(f, "OnClipping")))
     End Sub
 
