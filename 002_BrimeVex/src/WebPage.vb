@@ -105,6 +105,7 @@ Public Class WebPage
             ' OrElse keeps encode_page.Equals from running when no charset was found. A declared
             ' encoding equal to the preset skips the second read.
             If _PageEncoding = Nothing OrElse encode_page.Equals(encode_preset) Then
+                FindBaseHref(_pageHTML)
                 PageDecoded = True
                 _PageTitle = GetTitle()
                 _webStatus = wpStatus.SiteDecoded
@@ -121,9 +122,11 @@ Public Class WebPage
                 End If
                 'Check the status of the web/file
                 If RequestCancelled Then
+                    _webStatus = wpStatus.RequestCancelled
+                    RaiseEvent WebAction(_webStatus)
                     Exit Sub
                 Else        'Found a web site.
-                    ' After a re-read, a <base href> in the page replaces BaseURL and BaseUri,
+                    ' After either read, a <base href> in the page replaces BaseURL and BaseUri,
                     ' which later link resolution and the Referer use.
                     FindBaseHref(_pageHTML)
                     PageDecoded = True
@@ -175,7 +178,8 @@ Public Class WebPage
         i = 0 : j = 0
 
         ' Passes run while i <= 3: the third and fourth failed passes each ask the user, Cancel
-        ' sets RequestCancelled, and after the fourth the loop ends whatever the answer.
+        ' sets RequestCancelled, and after the fourth the loop ends whatever the answer, a page
+        ' not read counting as cancelled.
         While PageRead = False And i <= 3
             'Retry for several time until one connects to the web site
             While SiteResponded = False And j <= 3
@@ -191,8 +195,12 @@ Public Class WebPage
                     SiteResponded = True
                 Catch ex As System.Exception
                     Debug.WriteLine(ex.Message + "while getting (file) Resp from " + _URL)
+                    ' An error status carries a response that holds the connection until closed.
+                    If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
                     j = j + 1
                     'Failed to receive a response from the page.  Try again.
+                    ' A request that failed cannot be sent again, so each retry sends a new one.
+                    request = CType(Net.WebRequest.Create(_URL), HttpWebRequest)
                     request.Timeout = request.Timeout * 1
                 End Try
             End While
@@ -234,6 +242,8 @@ Public Class WebPage
         If SiteResponded And Not PageRead Then  'Terminate and exit
             MsgBox("Error reading from " + url)
             RequestCancelled = True     'Indicate a request has been canceled.
+        ElseIf Not PageRead Then    'No response even after the last Retry.
+            RequestCancelled = True
         End If
 
         'Close the open Web response and return the page.
@@ -248,6 +258,7 @@ Public Class WebPage
         Dim fr As StreamReader 'File reader to read from path
         ' The loop repeats only on IOException when the user picks Retry; any other exception
         ' cancels at once. A read that never succeeds returns Nothing.
+        SiteFound = False   'A page found by an earlier read does not end this loop.
         Do
             Try
                 fr = New StreamReader(path, encode) 'path is a string containing a file name
@@ -272,9 +283,10 @@ Public Class WebPage
         If _pageHTML = Nothing Then Return Nothing
 
         Dim encoder As Encoding
-        ' The value runs from "=" to the next double quote, so content="text/html;
-        ' charset=Shift_JIS" yields Shift_JIS; only the first match is used.
-        Dim pattern As String = "CHARSET\s*=\s*([^""]+)"""
+        ' The value runs from "=", or from a quote right after it, to the next quote, so
+        ' content="text/html; charset=Shift_JIS" and charset="Shift_JIS" both yield Shift_JIS;
+        ' only the first match is used.
+        Dim pattern As String = "CHARSET\s*=\s*[""']?([^""']+)[""']"
         Dim MyRegEx As New Regex(pattern, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Dim Matchdoc As Match = MyRegEx.Match(_pageHTML)
         If Matchdoc.Success Then
@@ -300,7 +312,7 @@ Public Class WebPage
             ' Groups(1) is the named group "match", the only group in the pattern.
             BaseRefURL = mc.Groups(1).Value
             Debug.WriteLine("Base Ref = " + BaseRefURL)
-            BaseRefUri = New Uri(BaseRefURL)    'Must be absolute address, otherwise it throws an exception.
+            BaseRefUri = New Uri(BaseUri, BaseRefURL)    'A relative address is taken against the page address.
             'baseURL is used as Referer.  BaseRefURL is used in decide hyperlink URL based on BaseRef in HTML text.
             BaseURL = BaseRefURL
             BaseUri = BaseRefUri
@@ -360,7 +372,7 @@ Public Class WebPage
         Dim search_link_end As String = "</A\s*>"           'End of a link <A tag.
         Dim search_link_Href As String = "<a\s+.*href\s*=\s*[""|']?(?<match>[^""'>]+)[""'>]"
         Dim search_SRC_img As String = ".+<img.+src\s*=\s*""(?<match>[^""]+)"""
-        Dim search_JS_or_mailto As String = ".+JAVASCRIPT|mailto:"
+        Dim search_JS_or_mailto As String = ".*JAVASCRIPT|mailto:"
         Dim MyRegEx_start As New Regex(search_link_start, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Dim MyRegEx_end As New Regex(search_link_end, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Dim MyRegEx_Href As New Regex(search_link_Href, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
@@ -459,7 +471,7 @@ Public Class WebPage
                     Dim mtchJSmailto As Match = MyRegEx_JSmailto.Match(TempResult)
 
                     '6. Save values of href in an arraylist if an href does not begin with a hash mark.
-                    If pos <= 0 And Not mtchJSmailto.Success Then   'JSmailto mailto
+                    If pos <> 0 And Not mtchJSmailto.Success Then   'JSmailto mailto
                         ' Each accepted link adds exactly one entry to _HyperLinks, _linkHREFs and
                         ' _linkText, so the three lists stay index-aligned; every branch below
                         ' must keep adding one item to each.
@@ -490,7 +502,7 @@ Public Class WebPage
                             If mtchJS.Success Then tempHTML = mtchJS.Groups(1).Value
                         End If
                         _linkText.Add(ConvertSymbols(tempHTML))      'Add link text to the ArrayList
-                    End If       'Pos < 0 and not JS
+                    End If       'Pos <> 0 and not JS
                 End If           'Mymatchalltag.Success
             End If               'ialltag > iLastEndTag
         Next count               'loop for a series of links in the body
@@ -533,8 +545,9 @@ Public Class WebPage
         _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, tabspace + "<TD")
 
         'Clean up the html text.
+        ' Tags are removed before symbols are converted, so a decoded "<" in the text is kept.
+        _bodyText = ConvertSymbols(RemoveHTMLtags(_bodyHTML))
         _bodyHTML = ConvertSymbols(_bodyHTML)
-        _bodyText = RemoveHTMLtags(_bodyHTML)
         _webStatus = wpStatus.TextExtracted
     End Sub
 
@@ -877,10 +890,9 @@ Public Class WebPage
 
     Public ReadOnly Property LinkText() As ArrayList
         Get
-            ' _linkText starts as an empty list and ExtractLinks always replaces it, so this
-            ' getter returns the last extraction's text and extracts only after Dispose has
-            ' cleared it.
-            If _linkText Is Nothing Then
+            ' Like LinkHREFs, this extracts the current page's links on every read; only after
+            ' Dispose has cleared the list does it return Nothing.
+            If _linkText IsNot Nothing Then
                 _bodyHTML = Nothing
                 ExtractBody()           'Extract body section of _pageHTML and save it into_bodyHTML.
                 ExtractLinks()  'Private call
@@ -913,9 +925,9 @@ Public Class WebPage
 
     Public ReadOnly Property PageTitle() As String
         Get
-            GetTitle()
-            ' _PageTitle is set by GetPage or GetPageFromStream; storing the placeholder makes
-            ' later reads return it too.
+            _PageTitle = GetTitle()
+            ' The title is read again from the current page, so one assigned through PageHTML
+            ' counts too; the placeholder stands in only while the page has no title.
             If _PageTitle Is Nothing Then  'In case, no page title was found.
                 _PageTitle = "This web page has no title."
             End If
@@ -975,6 +987,8 @@ Public Class WebPage
         End Get
         Set(ByVal Value As String)
             _pageHTML = Value
+            ' As after GetPage, a <base href> in the page replaces BaseURL and BaseUri.
+            FindBaseHref(_pageHTML)
         End Set
     End Property
 

@@ -244,6 +244,7 @@ Public Class LinkExplorerTests
         Using server As PageServer = NewServer()
             Dim f As Form1 = Explored(server)
             Dim le As LinkExplorer = Explorer(f)
+            server.Files("article.html") = Text.Encoding.GetEncoding("iso-8859-1").GetBytes(LinkExplorerTests.Article.Replace("<head>", "<head><meta charset=""iso-8859-1"">").Replace("Article text.", "Article text. Café: tea &lt; coffee."))
             Check(le.ListView1, "An article")
             CallMember(f, "ButtonToFavorites_Click", Nothing, Nothing)
             le.RB_RTF.Checked = True
@@ -267,7 +268,7 @@ Public Class LinkExplorerTests
             Assert.Equal("An article.rtf", Path.GetFileName(written))
             Dim clip As New RichTextBox
             clip.LoadFile(written)
-            Assert.Contains("Article text.", clip.Text)
+            Assert.Contains("Article text. Café: tea < coffee.", clip.Text)
             Assert.DoesNotContain("rtfBox", clip.Text)
             adl.Close()
         End Using
@@ -311,7 +312,7 @@ Public Class LinkExplorerTests
 
     <Fact>
     Public Sub OnlyLinksOfTheSiteDownloadTypesAreTakenAsFiles()
-        Using server As New PageServer("types.html", "<html><body><img src=""f.gif""><a href=""a.jpg"">a</a> <a href=""b.Jpg"">b</a>" &
+        Using server As New PageServer("types.html", "<html><head><base href=""files/""></head><body><img src=""f.gif""><a href=""a.jpg"">a</a> <a href=""b.Jpg"">b</a>" &
                                        "<a href=""c.zip"">c</a> <a href=""d.html"">d</a></body></html>")
             Dim site As New Site("S", server.Root & "types.html", "Default", "S")
             site.DownloadFifleType = New String() {".jpg", " .zip", ".gif"}
@@ -319,7 +320,7 @@ Public Class LinkExplorerTests
             t.URL = site.URL : t.DLSite = site : t.AEXref = "3"
             t.AutoExplore()
             Assert.Equal(dlThread.DLstatus.Completed, t.DLDstatus)
-            Assert.Equal(New String() {"3 " & server.Root & "a.jpg", "3 " & server.Root & "c.zip", "3 " & server.Root & "f.gif"},
+            Assert.Equal(New String() {"3 " & server.Root & "files/a.jpg", "3 " & server.Root & "files/c.zip", "3 " & server.Root & "files/f.gif"},
                          (From found As ArrayList In t.NewFiles Select found(0) & " " & found(1)).ToArray())
         End Using
 
@@ -330,6 +331,20 @@ Public Class LinkExplorerTests
         Assert.Equal(New Object() {True, True, False, False},
                      (From url As String In New String() {"http://127.0.0.1/a.ZIP", "http://127.0.0.1/a.gif", "http://127.0.0.1/a.Gif", "http://127.0.0.1/a.html"}
                       Select CallMember(f, "IsThisAfile", url)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub APageThatNeverRespondsFailsItsTaskAfterTheLastRetry()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim url As String = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/page.html"
+        probe.Stop()
+        Dim t As New dlThread(0, "ExploreHTM", 0)
+        t.URL = url : t.DLSite = New Site("S", url, "Default", "S")
+        Dim answer As Timer = Answering("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Retry)
+        t.AutoExplore()
+        answer.Stop()
+        Assert.Equal(dlThread.DLstatus.Failed, t.DLDstatus)
     End Sub
 
     <Fact>
