@@ -143,7 +143,7 @@ Public Class PathSolver
                 fnm = dir & n & "(" & m & ")" & Path.GetExtension(f)
                 Do Until Not File.Exists(fnm)
                     m = m + 1
-                    n = Path.GetFileNameWithoutExtension(nm)
+                    n = Path.GetFileNameWithoutExtension(f)
                     fnm = dir & n & "(" & m & ")" & Path.GetExtension(f)
                 Loop
             End If
@@ -400,7 +400,7 @@ Public Class PathSolver
             Case SiteProperty.FIleNaming.KeyWord_Article
                 fnm = kwd & ofn_art
             Case SiteProperty.FIleNaming.Date_OriginalName
-                fnm = Getdate(st) & kwd
+                fnm = Getdate(st) & ofn_art
             Case SiteProperty.FIleNaming.KeyWord
                 fnm = kwd
             Case SiteProperty.FIleNaming.DateDate
@@ -408,11 +408,11 @@ Public Class PathSolver
             Case SiteProperty.FIleNaming.KeyWord_Date
                 fnm = kwd & "_" & Getdate(st)
             Case SiteProperty.FIleNaming.Category_SiteID_KeyWord
-                fnm = st.Parent.Substring(1, st.Parent.Length - 1) & "_" & kwd
+                fnm = st.Parent.Substring(1, st.Parent.Length - 1) & "_" & st.ID & "_" & kwd
             Case SiteProperty.FIleNaming.Category_SiteID_KeyWord_Date
 
                 fnm = st.Parent.Substring(1, st.Parent.Length - 1) & "_" & st.ID & _
-                "_" & kwd
+                "_" & kwd & "_" & Getdate(st)
             Case SiteProperty.FIleNaming.SiteID_KeyWord
                 fnm = st.ID & kwd
             Case SiteProperty.FIleNaming.SiteID_KeyWord_Date

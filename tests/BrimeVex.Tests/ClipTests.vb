@@ -159,5 +159,7 @@ Public Class ClipTests
         Assert.Equal(dir & "World_NewsDaily_ABC(2).rtf", ps(PathSolver.Auto_Action.AutoClip, st))
 
         Assert.Equal(Path.Combine(top, "Temp", "kwpic.jpg"), ps(PathSolver.Auto_Action.AutoDownload, st))
+        st.FileNamingAEX = SiteProperty.FIleNaming.Date_OriginalName
+        Assert.Equal(Path.Combine(top, "Temp", Format(Now, "yyyyMMdd") & "pic.jpg"), ps(PathSolver.Auto_Action.AutoExplorer, st))
     End Sub
 End Class
