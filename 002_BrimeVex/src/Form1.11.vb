@@ -228,11 +228,14 @@ Partial Public Class Form1
 
         If Me.NeedsToWaitPageLoad Then
             Do While ExitLoop = False
-                ' 6 is Yes and 2 is Cancel. No asks again, so the user can load the right page
-                ' first.
+                ' 6 is Yes and 2 is Cancel, which ends the run. No asks again, so the user can load
+                ' the right page first.
                 Dim aPageReply As MsgBoxResult = MsgBox("Is the page you want run Macro on?", MsgBoxStyle.YesNoCancel)
                 If aPageReply = 6 Then ExitLoop = True
-                If aPageReply = 2 Then Exit Sub
+                If aPageReply = 2 Then
+                    Me.OnMacro = False
+                    Exit Sub
+                End If
             Loop
         End If
 

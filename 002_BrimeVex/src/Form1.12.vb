@@ -468,9 +468,11 @@ Partial Public Class Form1
                     CheckBoxMacroAEX.Checked = .MacroActionAutoExplore
                     CheckBoxMacroACH.Checked = .MacroActionAutoChase
                     cbMacro1TaskPerServer.Checked = .OneTaskPerServer
-                    nudMacroBuffSize.Value = .BufferSize
-                    nudMacroRetries.Value = .NumberOfRetries
-                    nudMacroThreads.Value = .NumberOfThreads
+                    ' A stored value outside a box's range (0 when the macro was saved without
+                    ' it) is shown as the nearest one the box allows, as setting it would throw.
+                    nudMacroBuffSize.Value = Math.Min(Math.Max(.BufferSize, nudMacroBuffSize.Minimum), nudMacroBuffSize.Maximum)
+                    nudMacroRetries.Value = Math.Min(Math.Max(.NumberOfRetries, nudMacroRetries.Minimum), nudMacroRetries.Maximum)
+                    nudMacroThreads.Value = Math.Min(Math.Max(.NumberOfThreads, nudMacroThreads.Minimum), nudMacroThreads.Maximum)
                     TextBoxMacroKeyWord.Text = .MacroKeyWord
                 End With
             End If

@@ -130,6 +130,21 @@ Public Class MacroTests
         Assert.Equal(1, site.Macros(0).SelectionStartFindNext)
         Assert.Equal("Stories", site.Macros(0).ID)
         Assert.Equal("today", site.Macros(0).MacroKeyWord)
+
+        ' A macro loaded without buffer, retry and thread settings (0) shows its own keyword, and
+        ' saving it keeps that keyword.
+        Dim old As New IC_Macro("Older", site.URL)
+        old.MacroActionAutoClip = True
+        old.MacroKeyWord = "yesterday"
+        site.Macros = New IC_Macro() {m, old}
+        f.LvMacroFavorites.Items.Clear()
+        CallMember(f, "ShowFavoriteLinks")
+        f.LvMacroFavorites.Items(1).Selected = True
+        Click(f, "ContextMenuEditMacro_Click")
+        Assert.Equal("Older", f.LabelMacroID.Text)
+        Assert.Equal("yesterday", f.TextBoxMacroKeyWord.Text)
+        Click(f, "ButtonMacroSave_Click")
+        Assert.Equal("today yesterday", site.Macros(0).MacroKeyWord & " " & site.Macros(1).MacroKeyWord)
     End Sub
 
     <Fact>
@@ -157,6 +172,12 @@ Public Class MacroTests
         Assert.True(CBool(GetMember(f, "NeedsToWaitPageLoad")))
         Assert.Equal(m.PageURL, CStr(GetMember(f, "URLToSync")))
         Assert.Equal("Stories of ##0d(+0) ##mmmm", CStr(GetMember(f, "MacroSelectionStartString")))
+
+        ' Cancel at "Is the page you want run Macro on?" ends the run.
+        Dim answer As Timer = Answering("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Cancel)
+        CallMember(f, "PageController", m.PageURL, Form1.PageRequest.DocComplete)
+        answer.Stop()
+        Assert.False(CBool(GetMember(f, "OnMacro")))
     End Sub
 
     Private Function Dates(ByVal text As String) As String
