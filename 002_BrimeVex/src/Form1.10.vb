@@ -20,9 +20,6 @@ Partial Public Class Form1
     Private Sub FillLinks()
         ' The sort handlers set StopCompare to False only around their own Sort call.
         Sorter.StopCompare = True
-        ' The handler is detached while items are rebuilt and re-added at the end. The two early
-        ' exits return with it still detached.
-        RemoveHandler LExplorer.ListView1.SelectedIndexChanged, AddressOf ListView1_SelectedIndexChanged
         ' Only the first fill after ButtonLinkDone resets FillCount does any work. The counter
         ' rises only after the body HTML was read, so a failed read allows a retry.
         If FillCount > 0 Then
@@ -42,6 +39,9 @@ Partial Public Class Form1
         If theVersion = theProduct.Standard Or theVersion = theProduct.Unspecified Then
             LExplorer.ListViewDL.CheckBoxes = False
         End If
+        ' The handler is detached while items are rebuilt and re-added at the end. The two early
+        ' exits above return before this, so they leave it attached.
+        RemoveHandler LExplorer.ListView1.SelectedIndexChanged, AddressOf ListView1_SelectedIndexChanged
         FillCount += 1
         'IMPORTANT: If you want to get all the links, set SelectedBodyHTML to nothing
         Dim index As Integer
@@ -195,6 +195,8 @@ Partial Public Class Form1
                             IndexACL += 1
                         End If
                     Catch ex As Exception
+                        ' The next row is added after the one that failed.
+                        IndexACL = .ListViewACL.Items.Count
                         MsgBox("Failed to Add Clipping ListView", MsgBoxStyle.Critical)
                     End Try
                 End If
@@ -434,11 +436,10 @@ Partial Public Class Form1
             Dim IndexAEX As Integer = .ListViewAEX.Items.Count
             Dim item As ListViewItem
             For Each item In .ListView1.Items
-                ' Every listed item is considered regardless of its check state. Each new URL is
-                ' recorded in URLtoExplore even when it is not a download type, so ButtonToAutoDL
-                ' will later skip it.
-                If (IsThisNewURL(item.SubItems(2).Text)) Then
-                    If IsThisAfile(item.SubItems(2).Text) Then
+                ' Every listed item is considered regardless of its check state. Only download
+                ' types are recorded in URLtoExplore, so ButtonToAutoDL can still queue the others.
+                If IsThisAfile(item.SubItems(2).Text) Then
+                    If (IsThisNewURL(item.SubItems(2).Text)) Then
                         .ListViewAEX.Items.Add(item.Text)
                         .ListViewAEX.Items(IndexAEX).SubItems.Add(item.SubItems(2).Text)
                         .ListViewAEX.Items(IndexAEX).SubItems.Add(TheSite.Parent)

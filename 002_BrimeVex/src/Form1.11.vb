@@ -641,6 +641,7 @@ ConfirmSelection:
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.LExplorer.ListViewACL.SelectedIndices.Count < 1 Then Exit Sub
         Me.ps.ArticleTitle = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
         Me.ps.Key_Word = Me.KeyWord
         Me.ps.Link_Label = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
@@ -676,6 +677,7 @@ ConfirmSelection:
     End Sub
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.LExplorer.ListViewDL.SelectedIndices.Count < 1 Then Exit Sub
         Me.ps.ArticleTitle = Me.LExplorer.ListViewDL.SelectedItems(0).SubItems(0).Text
         Me.ps.Key_Word = Me.KeyWord
         Me.ps.Link_Label = Me.LExplorer.ListViewDL.SelectedItems(0).SubItems(0).Text
@@ -707,6 +709,7 @@ ConfirmSelection:
     End Sub
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.LExplorer.ListViewAEX.SelectedIndices.Count < 1 Then Exit Sub
         ' For this list the article title comes from the third column, not the first.
         Me.ps.ArticleTitle = Me.LExplorer.ListViewAEX.SelectedItems(0).SubItems(2).Text
         Me.ps.Key_Word = Me.KeyWord
@@ -735,10 +738,11 @@ ConfirmSelection:
             Exit Sub
         End If
         ' Relies on the drop handler appending the new item at the end of ListViewDL. That last
-        ' item is then checked for auto-chase.
+        ' item is then checked for auto-chase, if the drop added one.
+        Dim dlCount As Integer = Me.LExplorer.ListViewDL.Items.Count
         Me.ListViewDL_DragDrop(Nothing, Nothing)
         With Me.LExplorer.ListViewDL
-            .Items(.Items.Count - 1).Checked = True
+            If .Items.Count > dlCount Then .Items(.Items.Count - 1).Checked = True
         End With
     End Sub
 
@@ -759,7 +763,7 @@ ConfirmSelection:
 
     Private Sub MenuItemViewImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim SinglePageBrowser As New OnePageBrowser
-        If Me.LExplorer.ListView1.SelectedIndices.Count > 0 AndAlso Me.HyperLinkItems.Count > 1 Then
+        If Me.LExplorer.ListView1.SelectedIndices.Count > 0 AndAlso Me.HyperLinkItems.Count > 0 Then
             Dim baseLink As New Uri(Me.URLOnBrowser)
             ' Relative links in column 0 are resolved against the page shown in the browser.
             Dim fullLink As New Uri(baseLink, Me.LExplorer.ListView1.SelectedItems(0).SubItems(0).Text.ToString)

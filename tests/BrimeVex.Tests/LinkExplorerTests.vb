@@ -172,6 +172,14 @@ Public Class LinkExplorerTests
                          (From item As ListViewItem In lv.Items Select item.SubItems(1).Text).ToArray())
             CallMember(f, "ButtonCheckAll_Click", Nothing, Nothing)
             Assert.Equal(7, lv.CheckedItems.Count)
+
+            ' Fetches of the page that complete again while it is listed leave the list as it is,
+            ' and selecting a link still takes its label and address.
+            For i As Integer = 1 To 3
+                CallMember(f, "GotPage", WebPage.wpStatus.SiteDecoded)
+            Next
+            lv.Items(0).Selected = True
+            Assert.Equal(lv.Items(0).SubItems(2).Text, GetMember(f, "Lv1SelectedURL"))
         End Using
     End Sub
 
@@ -246,12 +254,17 @@ Public Class LinkExplorerTests
             CallMember(f, "ButtonToFavorites_Click", Nothing, Nothing)
             le.RB_RTF.Checked = True
             le.ListViewACL.Handle.ToString()
-            le.ListViewACL.Items(0).Selected = True
             Dim said As New Collections.Generic.List(Of String)
             Dim answer As Timer = Answering("MessageBoxForm", Sub(box)
                                                                   said.Add(CStr(GetMember(box, "msgbox_text")))
                                                                   box.DialogResult = DialogResult.OK
                                                               End Sub)
+            ' With nothing selected in a queue, asking where it will be saved does nothing.
+            For Each menu As String In New String() {"MenuItem6_Click", "MenuItem9_Click", "MenuItem12_Click"}
+                CallMember(f, menu, Nothing, EventArgs.Empty)
+            Next
+            Assert.Empty(said)
+            le.ListViewACL.Items(0).Selected = True
             CallMember(f, "MenuItem6_Click", Nothing, EventArgs.Empty)
             Dim adl As AutoDownloader = GoDownloader(f)
             Dim article As String = server.Root & "article.html"
@@ -295,6 +308,9 @@ Public Class LinkExplorerTests
         Using server As PageServer = NewServer()
             Dim f As Form1 = Explored(server, Form1.theProduct.Professional)
             Dim le As LinkExplorer = Explorer(f)
+            ' With no link selected, Auto-Chase queues and checks nothing.
+            CallMember(f, "MenuItemToAutoChase_Click", Nothing, Nothing)
+            Assert.Equal(0, le.ListViewDL.Items.Count)
             le.ListView1.Items(5).Selected = True
             CallMember(f, "MenuItemToAutoChase_Click", Nothing, Nothing)
             Assert.True(le.ListViewDL.Items(0).Checked)
