@@ -188,9 +188,9 @@ Public Class PathSolver
                 SubFolder3 = st.AutoEX3rdSubFolder
         End Select
 
-        ' Only the first level handles CategoryTree; at levels 2 and 3 it adds nothing, and level
-        ' 3 has no KeyWord_LinkLabel case. KeyWord variants join kwd to the next value with no
-        ' separator.
+        ' At levels 2 and 3 CategoryTree drops the leading separator of FullPath, which the first
+        ' level keeps for the join with TopFolder below. KeyWord variants join kwd to the next
+        ' value with no separator.
         Select Case SubFolder1
             Case SiteProperty.SubFolder.CategoryTree
                 sb = sb & st.FullPath & Path.DirectorySeparatorChar
@@ -220,6 +220,9 @@ Public Class PathSolver
         End Select
 
         Select Case SubFolder2
+            Case SiteProperty.SubFolder.CategoryTree
+                sb = sb & st.FullPath.TrimStart(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+
             Case SiteProperty.SubFolder.Category
                 sb = sb & st.Parent & Path.DirectorySeparatorChar
 
@@ -245,6 +248,9 @@ Public Class PathSolver
         End Select
 
         Select Case SubFolder3
+            Case SiteProperty.SubFolder.CategoryTree
+                sb = sb & st.FullPath.TrimStart(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+
             Case SiteProperty.SubFolder.Category
                 sb = sb & st.Parent & Path.DirectorySeparatorChar
 
@@ -257,6 +263,8 @@ Public Class PathSolver
                 sb = sb & kwd & st.ID & Path.DirectorySeparatorChar
             Case SiteProperty.SubFolder.LinkLabel
                 sb = sb & llb.Trim(ChrW(13)) & Path.DirectorySeparatorChar
+            Case SiteProperty.SubFolder.KeyWord_LinkLabel
+                sb = sb & kwd & llb.Trim(ChrW(13)) & Path.DirectorySeparatorChar
             Case SiteProperty.SubFolder.KeyWord
                 sb = sb & kwd & Path.DirectorySeparatorChar
             Case SiteProperty.SubFolder.DateDate

@@ -135,6 +135,12 @@ Public Class ClipTests
         Assert.Equal(Path.Combine(top, "World", "Europe", "_World") & Sep, ps.FileDir(PathSolver.Auto_Action.AutoDownload, st))
 
         Assert.Equal(Path.Combine(top, "Temp") & Sep, ps.FileDir(PathSolver.Auto_Action.AutoExplorer, st))
+
+        ' The levels below the first take each choice their lists offer.
+        st.AutoEX1stSubFolder = SiteProperty.SubFolder.SiteID
+        st.AutoEX2ndSubFolder = SiteProperty.SubFolder.CategoryTree
+        st.AutoEX3rdSubFolder = SiteProperty.SubFolder.KeyWord_LinkLabel
+        Assert.Equal(Path.Combine(top, "NewsDaily", "World", "Europe", "kwSun rise") & Sep, ps.FileDir(PathSolver.Auto_Action.AutoExplorer, st))
     End Sub
 
     <Fact>
