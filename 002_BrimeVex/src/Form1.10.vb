@@ -249,7 +249,7 @@ Partial Public Class Form1
 
         With LExplorer
             Dim lvACL As ListViewItem
-            For Each lvACL In .ListViewACL.Items
+            For Each lvACL In New ArrayList(.ListViewACL.Items)
 
                 If lvACL.Selected = True Then
                     lvACL.Remove()
@@ -331,7 +331,7 @@ Partial Public Class Form1
 
         With LExplorer
             Dim lv As ListViewItem
-            For Each lv In .ListViewDL.Items
+            For Each lv In New ArrayList(.ListViewDL.Items)
                 If lv.Selected = True Then
                     lv.Remove()
                 End If
@@ -380,7 +380,7 @@ Partial Public Class Form1
 
         With LExplorer
             Dim lv As ListViewItem
-            For Each lv In .ListViewAEX.Items
+            For Each lv In New ArrayList(.ListViewAEX.Items)
                 If lv.Selected = True Then
                     lv.Remove()
                 End If

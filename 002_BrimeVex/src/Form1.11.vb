@@ -655,7 +655,7 @@ ConfirmSelection:
 
         With Me.LExplorer
             Dim itm As System.Windows.Forms.ListViewItem
-            For Each itm In .ListViewACL.Items
+            For Each itm In New ArrayList(.ListViewACL.Items)
                 If itm.Selected Then
                     Me.URLtoClip.Remove(itm.SubItems(1).Text)
                     itm.Remove()
@@ -689,7 +689,7 @@ ConfirmSelection:
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         With Me.LExplorer
             Dim itm As System.Windows.Forms.ListViewItem
-            For Each itm In .ListViewDL.Items
+            For Each itm In New ArrayList(.ListViewDL.Items)
                 If itm.Selected Then
                     itm.Remove()
                     Me.URLtoExplore.Remove(itm.SubItems(1).Text)
@@ -722,7 +722,7 @@ ConfirmSelection:
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         With Me.LExplorer
             Dim itm As System.Windows.Forms.ListViewItem
-            For Each itm In .ListViewAEX.Items
+            For Each itm In New ArrayList(.ListViewAEX.Items)
                 If itm.Selected Then
                     itm.Remove()
                     Me.URLtoExplore.Remove(itm.SubItems(1).Text)

@@ -207,6 +207,20 @@ Public Class LinkExplorerTests
     End Sub
 
     <Fact>
+    Public Sub RemoveTakesEverySelectedRowOffItsQueue()
+        Using server As PageServer = NewServer()
+            Dim f As Form1 = Explored(server)
+            Dim le As LinkExplorer = Explorer(f)
+            CallMember(f, "ButtonDLAllFiles_Click", Nothing, Nothing)
+            le.ListViewAEX.Handle.ToString()
+            le.ListViewAEX.Items(0).Selected = True
+            le.ListViewAEX.Items(1).Selected = True
+            CallMember(f, "MenuItem13_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(New String() {"Zip pack", "Missing zip"}, Labels(le.ListViewAEX))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StartDownloadsClipsAndExploresTheRowsAndExitSavesTheSettings()
         Using server As PageServer = NewServer()
             Dim f As Form1 = Explored(server)
