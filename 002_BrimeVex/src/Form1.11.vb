@@ -228,11 +228,14 @@ Partial Public Class Form1
 
         If Me.NeedsToWaitPageLoad Then
             Do While ExitLoop = False
-                ' 6 is Yes and 2 is Cancel. No asks again, so the user can load the right page
-                ' first.
+                ' 6 is Yes and 2 is Cancel, which ends the run. No asks again, so the user can load
+                ' the right page first.
                 Dim aPageReply As MsgBoxResult = MsgBox("Is the page you want run Macro on?", MsgBoxStyle.YesNoCancel)
                 If aPageReply = 6 Then ExitLoop = True
-                If aPageReply = 2 Then Exit Sub
+                If aPageReply = 2 Then
+                    Me.OnMacro = False
+                    Exit Sub
+                End If
             Loop
         End If
 
@@ -638,6 +641,7 @@ ConfirmSelection:
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.LExplorer.ListViewACL.SelectedIndices.Count < 1 Then Exit Sub
         Me.ps.ArticleTitle = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
         Me.ps.Key_Word = Me.KeyWord
         Me.ps.Link_Label = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
@@ -651,7 +655,7 @@ ConfirmSelection:
 
         With Me.LExplorer
             Dim itm As System.Windows.Forms.ListViewItem
-            For Each itm In .ListViewACL.Items
+            For Each itm In New ArrayList(.ListViewACL.Items)
                 If itm.Selected Then
                     Me.URLtoClip.Remove(itm.SubItems(1).Text)
                     itm.Remove()
@@ -673,6 +677,7 @@ ConfirmSelection:
     End Sub
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.LExplorer.ListViewDL.SelectedIndices.Count < 1 Then Exit Sub
         Me.ps.ArticleTitle = Me.LExplorer.ListViewDL.SelectedItems(0).SubItems(0).Text
         Me.ps.Key_Word = Me.KeyWord
         Me.ps.Link_Label = Me.LExplorer.ListViewDL.SelectedItems(0).SubItems(0).Text
@@ -684,7 +689,7 @@ ConfirmSelection:
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         With Me.LExplorer
             Dim itm As System.Windows.Forms.ListViewItem
-            For Each itm In .ListViewDL.Items
+            For Each itm In New ArrayList(.ListViewDL.Items)
                 If itm.Selected Then
                     itm.Remove()
                     Me.URLtoExplore.Remove(itm.SubItems(1).Text)
@@ -704,6 +709,7 @@ ConfirmSelection:
     End Sub
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.LExplorer.ListViewAEX.SelectedIndices.Count < 1 Then Exit Sub
         ' For this list the article title comes from the third column, not the first.
         Me.ps.ArticleTitle = Me.LExplorer.ListViewAEX.SelectedItems(0).SubItems(2).Text
         Me.ps.Key_Word = Me.KeyWord
@@ -716,7 +722,7 @@ ConfirmSelection:
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         With Me.LExplorer
             Dim itm As System.Windows.Forms.ListViewItem
-            For Each itm In .ListViewAEX.Items
+            For Each itm In New ArrayList(.ListViewAEX.Items)
                 If itm.Selected Then
                     itm.Remove()
                     Me.URLtoExplore.Remove(itm.SubItems(1).Text)
@@ -732,10 +738,11 @@ ConfirmSelection:
             Exit Sub
         End If
         ' Relies on the drop handler appending the new item at the end of ListViewDL. That last
-        ' item is then checked for auto-chase.
+        ' item is then checked for auto-chase, if the drop added one.
+        Dim dlCount As Integer = Me.LExplorer.ListViewDL.Items.Count
         Me.ListViewDL_DragDrop(Nothing, Nothing)
         With Me.LExplorer.ListViewDL
-            .Items(.Items.Count - 1).Checked = True
+            If .Items.Count > dlCount Then .Items(.Items.Count - 1).Checked = True
         End With
     End Sub
 
@@ -756,7 +763,7 @@ ConfirmSelection:
 
     Private Sub MenuItemViewImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim SinglePageBrowser As New OnePageBrowser
-        If Me.LExplorer.ListView1.SelectedIndices.Count > 0 AndAlso Me.HyperLinkItems.Count > 1 Then
+        If Me.LExplorer.ListView1.SelectedIndices.Count > 0 AndAlso Me.HyperLinkItems.Count > 0 Then
             Dim baseLink As New Uri(Me.URLOnBrowser)
             ' Relative links in column 0 are resolved against the page shown in the browser.
             Dim fullLink As New Uri(baseLink, Me.LExplorer.ListView1.SelectedItems(0).SubItems(0).Text.ToString)

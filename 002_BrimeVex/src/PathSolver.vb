@@ -143,7 +143,7 @@ Public Class PathSolver
                 fnm = dir & n & "(" & m & ")" & Path.GetExtension(f)
                 Do Until Not File.Exists(fnm)
                     m = m + 1
-                    n = Path.GetFileNameWithoutExtension(nm)
+                    n = Path.GetFileNameWithoutExtension(f)
                     fnm = dir & n & "(" & m & ")" & Path.GetExtension(f)
                 Loop
             End If
@@ -188,9 +188,9 @@ Public Class PathSolver
                 SubFolder3 = st.AutoEX3rdSubFolder
         End Select
 
-        ' Only the first level handles CategoryTree; at levels 2 and 3 it adds nothing, and level
-        ' 3 has no KeyWord_LinkLabel case. KeyWord variants join kwd to the next value with no
-        ' separator.
+        ' At levels 2 and 3 CategoryTree drops the leading separator of FullPath, which the first
+        ' level keeps for the join with TopFolder below. KeyWord variants join kwd to the next
+        ' value with no separator.
         Select Case SubFolder1
             Case SiteProperty.SubFolder.CategoryTree
                 sb = sb & st.FullPath & Path.DirectorySeparatorChar
@@ -220,6 +220,9 @@ Public Class PathSolver
         End Select
 
         Select Case SubFolder2
+            Case SiteProperty.SubFolder.CategoryTree
+                sb = sb & st.FullPath.TrimStart(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+
             Case SiteProperty.SubFolder.Category
                 sb = sb & st.Parent & Path.DirectorySeparatorChar
 
@@ -245,6 +248,9 @@ Public Class PathSolver
         End Select
 
         Select Case SubFolder3
+            Case SiteProperty.SubFolder.CategoryTree
+                sb = sb & st.FullPath.TrimStart(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+
             Case SiteProperty.SubFolder.Category
                 sb = sb & st.Parent & Path.DirectorySeparatorChar
 
@@ -257,6 +263,8 @@ Public Class PathSolver
                 sb = sb & kwd & st.ID & Path.DirectorySeparatorChar
             Case SiteProperty.SubFolder.LinkLabel
                 sb = sb & llb.Trim(ChrW(13)) & Path.DirectorySeparatorChar
+            Case SiteProperty.SubFolder.KeyWord_LinkLabel
+                sb = sb & kwd & llb.Trim(ChrW(13)) & Path.DirectorySeparatorChar
             Case SiteProperty.SubFolder.KeyWord
                 sb = sb & kwd & Path.DirectorySeparatorChar
             Case SiteProperty.SubFolder.DateDate
@@ -400,7 +408,7 @@ Public Class PathSolver
             Case SiteProperty.FIleNaming.KeyWord_Article
                 fnm = kwd & ofn_art
             Case SiteProperty.FIleNaming.Date_OriginalName
-                fnm = Getdate(st) & kwd
+                fnm = Getdate(st) & ofn_art
             Case SiteProperty.FIleNaming.KeyWord
                 fnm = kwd
             Case SiteProperty.FIleNaming.DateDate
@@ -408,11 +416,11 @@ Public Class PathSolver
             Case SiteProperty.FIleNaming.KeyWord_Date
                 fnm = kwd & "_" & Getdate(st)
             Case SiteProperty.FIleNaming.Category_SiteID_KeyWord
-                fnm = st.Parent.Substring(1, st.Parent.Length - 1) & "_" & kwd
+                fnm = st.Parent.Substring(1, st.Parent.Length - 1) & "_" & st.ID & "_" & kwd
             Case SiteProperty.FIleNaming.Category_SiteID_KeyWord_Date
 
                 fnm = st.Parent.Substring(1, st.Parent.Length - 1) & "_" & st.ID & _
-                "_" & kwd
+                "_" & kwd & "_" & Getdate(st)
             Case SiteProperty.FIleNaming.SiteID_KeyWord
                 fnm = st.ID & kwd
             Case SiteProperty.FIleNaming.SiteID_KeyWord_Date
