@@ -508,7 +508,6 @@ Public Class dlThread
         Dim respTry, readError As Integer
         Dim respOK, readDone As Boolean
 
-        myHttpWebRequest = System.Net.WebRequest.Create(_url)
         respOK = False
         readDone = False
         respTry = 0
@@ -519,6 +518,7 @@ Public Class dlThread
             Do While respOK = False And respTry <= _maxTries
                 Try
                     respTry += 1
+                    myHttpWebRequest = System.Net.WebRequest.Create(_url)
                     myHttpWebRequest.KeepAlive = False
                     myHttpWebRequest.Referer = _referer
                     myHttpWebRequest.Method = "GET"
@@ -571,6 +571,7 @@ Public Class dlThread
                         ' is never left under FilePath.
                         If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                         If Not myHttpWebResponse Is Nothing Then myHttpWebResponse.Close()
+                        respOK = False
                         _dlStatus = DLstatus.Retry
                         readError += 1
                         _tries = respTry + readError
@@ -607,7 +608,6 @@ Public Class dlThread
         Dim respTry, readError As Integer
         Dim respOK, readDone As Boolean
 
-        myHttpWebRequest = System.Net.WebRequest.Create(_url)
         respOK = False
         readDone = False
         respTry = 0
@@ -616,6 +616,7 @@ Public Class dlThread
             Do While respOK = False And respTry <= _maxTries
                 Try
                     respTry += 1
+                    myHttpWebRequest = System.Net.WebRequest.Create(_url)
                     myHttpWebRequest.KeepAlive = False
                     myHttpWebRequest.Referer = _referer
                     myHttpWebRequest.Method = "GET"
@@ -680,6 +681,7 @@ Public Class dlThread
                         If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                         If Not inStream Is Nothing Then inStream.Close()
                         If Not myHttpWebResponse Is Nothing Then myHttpWebResponse.Close()
+                        respOK = False
                         _dlStatus = DLstatus.Retry
                         readError += 1
                         _tries = respTry + readError
