@@ -703,8 +703,8 @@ Public Class dlThread
 
     ''' <summary>
     ''' Copies FromStream into ToStream in chunks of up to BuffSize bytes, updating BytesDLD and
-    ''' DownloadSpeed. Returns False on the first read or write exception and True otherwise,
-    ''' including a zero-byte body.
+    ''' DownloadSpeed. Returns False on the first read or write exception or when fewer bytes than
+    ''' FileSize arrived, and True otherwise, including a zero-byte body.
     ''' </summary>
     Private Function CopyData(ByVal FromStream As System.IO.Stream, _
                            ByVal ToStream As System.IO.Stream) As Boolean
@@ -766,7 +766,7 @@ Public Class dlThread
             _bytesDLD += iBytesRead
             _Dlspeed = _bytesDLD / DateTime.Now.Subtract(beginTime).TotalSeconds
         End If
-        Return True
+        Return _bytesDLD >= _fileSize
     End Function
     ''' <summary>
     ''' Same copy as the two-stream overload, but each chunk goes to both streams, so PictureGetter
@@ -827,6 +827,6 @@ Public Class dlThread
             _bytesDLD += iBytesRead
             _Dlspeed = _bytesDLD / DateTime.Now.Subtract(beginTime).TotalSeconds
         End If
-        Return True
+        Return _bytesDLD >= _fileSize
     End Function
 End Class
