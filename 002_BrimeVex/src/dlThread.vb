@@ -658,14 +658,14 @@ Public Class dlThread
                         Try
                             inStream.Position = 0
                             im = New System.Drawing.Bitmap(inStream)
+                            ' The size is kept even for rejected pictures so the caller can show it.
+                            _pictureWidth = im.Width : _pictureHeight = im.Height
                         Catch ex As Exception
                             System.Diagnostics.Debug.WriteLine(ex.Message & " from ms==>bmp")
                             If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                             _dlStatus = DLstatus.InvalidFormat
                             Exit Do
                         End Try
-                        ' The size is kept even for rejected pictures so the caller can show it.
-                        _pictureWidth = im.Width : _pictureHeight = im.Height
                         ' Both sides must reach the minimum. With 200 by 150, a 300 by 100 picture
                         ' is too small. The defaults of 0 accept any decodable picture.
                         If im.Width >= minW AndAlso im.Height >= minH Then
