@@ -674,6 +674,7 @@ Public Class dlThread
                             If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                             _dlStatus = DLstatus.PictureTooSmall
                         End If
+                        im.Dispose()
                     Else
                         outFile.Close()
                         System.Diagnostics.Debug.WriteLine("Read failed")
