@@ -5,11 +5,14 @@
 Public Class LinkExplorerTests
 
     ''' <summary>
-    ''' Serves Files (path without the leading "/", body) at Root; anything else is a 404.
+    ''' Serves Files (path without the leading "/", body) at Root; anything else is a 404. A path in
+    ''' Busy is next answered 503, one in Cut by closing the connection after half the body.
     ''' </summary>
     Private Class PageServer
         Implements IDisposable
         Public ReadOnly Files As New Collections.Generic.Dictionary(Of String, Byte())
+        Public ReadOnly Busy As New Collections.Generic.HashSet(Of String)
+        Public ReadOnly Cut As New Collections.Generic.HashSet(Of String)
         Public ReadOnly Root As String
         Private ReadOnly listener As New Net.HttpListener
 
@@ -41,8 +44,16 @@ Public Class LinkExplorerTests
                     Return
                 End Try
                 Dim body As Byte() = Nothing
-                If Files.TryGetValue(c.Request.Url.AbsolutePath.TrimStart("/"c), body) Then
+                Dim name As String = c.Request.Url.AbsolutePath.TrimStart("/"c)
+                If Busy.Remove(name) Then
+                    c.Response.StatusCode = 503
+                ElseIf Files.TryGetValue(name, body) Then
                     c.Response.ContentLength64 = body.Length
+                    If Cut.Remove(name) Then
+                        c.Response.OutputStream.Write(body, 0, body.Length \ 2)
+                        c.Response.Abort()
+                        Continue While
+                    End If
                     c.Response.OutputStream.Write(body, 0, body.Length)
                 Else
                     c.Response.StatusCode = 404
@@ -304,6 +315,32 @@ Public Class LinkExplorerTests
             Assert.Equal("ChaseNext ChaseNext", Rows(adl)(0).SubItems(2).Text & " " & Row(adl, page3).SubItems(2).Text)
             Assert.Equal("Completed", Status(Row(adl, server.Root & "two.jpg")))
             adl.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ADownloadRefusedOrCutOffIsTriedAgainUntilWholeAndOneNotAPictureIsDropped()
+        Using server As PageServer = NewServer()
+            NewWorkFolder()
+            server.Files("cut.zip") = server.Files("pack.zip") : server.Files("cut.jpg") = server.Files("big.jpg")
+            server.Files("page.jpg") = Text.Encoding.ASCII.GetBytes("<html>Not found</html>")
+            server.Busy.Add("pack.zip") : server.Busy.Add("big.jpg") : server.Cut.Add("cut.zip") : server.Cut.Add("cut.jpg")
+            Dim ended As Integer = 0
+            Dim tasks = (From name As String In New String() {"pack.zip", "big.jpg", "cut.zip", "cut.jpg", "page.jpg"}
+                         Select New dlThread(0, "FileDownload", 0) With {.URL = server.Root & name, .FilePath = Path.GetFullPath(name),
+                                                                        .DLSite = New Site, .BuffSize = 4096, .MaxTries = 1}).ToArray()
+            Dim threads = (From t As dlThread In tasks Select New Threading.Thread(AddressOf t.dlStart)).ToArray()
+            For Each t As dlThread In tasks
+                AddHandler t.dlCompleted, Sub(sender, e) Threading.Interlocked.Increment(ended)
+            Next
+            For Each th As Threading.Thread In threads : th.Start() : Next
+            For Each th As Threading.Thread In threads : th.Join(60000) : Next
+            Assert.Equal("Completed Completed Completed Completed InvalidFormat 5",
+                         String.Join(" ", (From t As dlThread In tasks Select st = t.DLDstatus.ToString()).ToArray()) & " " & ended)
+            For Each t As dlThread In tasks.Take(4)
+                Assert.Equal(server.Files(Path.GetFileName(t.FilePath)), File.ReadAllBytes(t.FilePath))
+            Next
+            Assert.False(File.Exists(tasks(4).FilePath))
         End Using
     End Sub
 
