@@ -508,7 +508,6 @@ Public Class dlThread
         Dim respTry, readError As Integer
         Dim respOK, readDone As Boolean
 
-        myHttpWebRequest = System.Net.WebRequest.Create(_url)
         respOK = False
         readDone = False
         respTry = 0
@@ -519,6 +518,7 @@ Public Class dlThread
             Do While respOK = False And respTry <= _maxTries
                 Try
                     respTry += 1
+                    myHttpWebRequest = System.Net.WebRequest.Create(_url)
                     myHttpWebRequest.KeepAlive = False
                     myHttpWebRequest.Referer = _referer
                     myHttpWebRequest.Method = "GET"
@@ -571,6 +571,7 @@ Public Class dlThread
                         ' is never left under FilePath.
                         If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                         If Not myHttpWebResponse Is Nothing Then myHttpWebResponse.Close()
+                        respOK = False
                         _dlStatus = DLstatus.Retry
                         readError += 1
                         _tries = respTry + readError
@@ -607,7 +608,6 @@ Public Class dlThread
         Dim respTry, readError As Integer
         Dim respOK, readDone As Boolean
 
-        myHttpWebRequest = System.Net.WebRequest.Create(_url)
         respOK = False
         readDone = False
         respTry = 0
@@ -616,6 +616,7 @@ Public Class dlThread
             Do While respOK = False And respTry <= _maxTries
                 Try
                     respTry += 1
+                    myHttpWebRequest = System.Net.WebRequest.Create(_url)
                     myHttpWebRequest.KeepAlive = False
                     myHttpWebRequest.Referer = _referer
                     myHttpWebRequest.Method = "GET"
@@ -657,14 +658,14 @@ Public Class dlThread
                         Try
                             inStream.Position = 0
                             im = New System.Drawing.Bitmap(inStream)
+                            ' The size is kept even for rejected pictures so the caller can show it.
+                            _pictureWidth = im.Width : _pictureHeight = im.Height
                         Catch ex As Exception
                             System.Diagnostics.Debug.WriteLine(ex.Message & " from ms==>bmp")
                             If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                             _dlStatus = DLstatus.InvalidFormat
                             Exit Do
                         End Try
-                        ' The size is kept even for rejected pictures so the caller can show it.
-                        _pictureWidth = im.Width : _pictureHeight = im.Height
                         ' Both sides must reach the minimum. With 200 by 150, a 300 by 100 picture
                         ' is too small. The defaults of 0 accept any decodable picture.
                         If im.Width >= minW AndAlso im.Height >= minH Then
@@ -673,6 +674,7 @@ Public Class dlThread
                             If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                             _dlStatus = DLstatus.PictureTooSmall
                         End If
+                        im.Dispose()
                     Else
                         outFile.Close()
                         System.Diagnostics.Debug.WriteLine("Read failed")
@@ -680,6 +682,7 @@ Public Class dlThread
                         If IO.File.Exists(_filePath) Then IO.File.Delete(_filePath)
                         If Not inStream Is Nothing Then inStream.Close()
                         If Not myHttpWebResponse Is Nothing Then myHttpWebResponse.Close()
+                        respOK = False
                         _dlStatus = DLstatus.Retry
                         readError += 1
                         _tries = respTry + readError
@@ -701,8 +704,8 @@ Public Class dlThread
 
     ''' <summary>
     ''' Copies FromStream into ToStream in chunks of up to BuffSize bytes, updating BytesDLD and
-    ''' DownloadSpeed. Returns False on the first read or write exception and True otherwise,
-    ''' including a zero-byte body.
+    ''' DownloadSpeed. Returns False on the first read or write exception or when fewer bytes than
+    ''' FileSize arrived, and True otherwise, including a zero-byte body.
     ''' </summary>
     Private Function CopyData(ByVal FromStream As System.IO.Stream, _
                            ByVal ToStream As System.IO.Stream) As Boolean
@@ -764,7 +767,7 @@ Public Class dlThread
             _bytesDLD += iBytesRead
             _Dlspeed = _bytesDLD / DateTime.Now.Subtract(beginTime).TotalSeconds
         End If
-        Return True
+        Return _bytesDLD >= _fileSize
     End Function
     ''' <summary>
     ''' Same copy as the two-stream overload, but each chunk goes to both streams, so PictureGetter
@@ -825,6 +828,6 @@ Public Class dlThread
             _bytesDLD += iBytesRead
             _Dlspeed = _bytesDLD / DateTime.Now.Subtract(beginTime).TotalSeconds
         End If
-        Return True
+        Return _bytesDLD >= _fileSize
     End Function
 End Class
