@@ -326,7 +326,7 @@ Public Class AutoDownloader
             aTask = ctentry.Value
             ' CurrentTasks maps a list row to its thread. A thread that is no longer running gives
             ' up its slot and its server reservation here, in case dlCompleted did not.
-            If (aTask.ThreadState And Threading.ThreadState.Running) = Threading.ThreadState.Running Then
+            If aTask.IsAlive Then
                 numDLing += 1
             Else
                 Dim removerow As Integer
@@ -910,7 +910,7 @@ Public Class AutoDownloader
 
         For Each CTEntry In CurrentTasks
             aTask = CTEntry.Value
-            If (aTask.ThreadState And Threading.ThreadState.Running) = Threading.ThreadState.Running Then
+            If aTask.IsAlive Then
                 aTask.Abort()
             End If
         Next

@@ -10,6 +10,8 @@ Public Class LinkExplorerTests
     Private Class PageServer
         Implements IDisposable
         Public ReadOnly Files As New Collections.Generic.Dictionary(Of String, Byte())
+        ''' <summary>Paths of Files that are served once, then are a 404.</summary>
+        Public ReadOnly Once As New Collections.Generic.HashSet(Of String)
         Public ReadOnly Root As String
         Private ReadOnly listener As New Net.HttpListener
 
@@ -42,6 +44,7 @@ Public Class LinkExplorerTests
                 End Try
                 Dim body As Byte() = Nothing
                 If Files.TryGetValue(c.Request.Url.AbsolutePath.TrimStart("/"c), body) Then
+                    If Once.Remove(c.Request.Url.AbsolutePath.TrimStart("/"c)) Then Files.Remove(c.Request.Url.AbsolutePath.TrimStart("/"c))
                     c.Response.ContentLength64 = body.Length
                     c.Response.OutputStream.Write(body, 0, body.Length)
                 Else
@@ -344,6 +347,40 @@ Public Class LinkExplorerTests
             CallMember(adl, "StartDLthread")
             Assert.Equal("Started DuplicateURL", Status(Rows(adl)(0)) & " " & Status(Rows(adl)(1)))
             Assert.Equal(1, CType(GetMember(adl, "CurrentTasks"), Hashtable).Count)
+            adl.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFinishedTaskGivesUpItsSlotAndExitStartsNoMoreTasks()
+        Using server As PageServer = NewServer()
+            ' Its charset makes the page be read again; the second read finds it gone and is
+            ' cancelled, and its task ends without reporting.
+            server.Files("latin.html") = Text.Encoding.ASCII.GetBytes("<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=iso-8859-1""></head><body>x</body></html>")
+            server.Once.Add("latin.html")
+            NewWorkFolder()
+            Dim f As New Form1
+            f.LoadSiteTree()
+            Dim adl As New AutoDownloader
+            adl.mainForm = f
+            adl.AEXlinks.Add(server.Root & "latin.html") : adl.AEXlabels.Add("L") : adl.AEXfullPaths.Add("")
+            adl.AEXsiteIDs.Add("DefaultSite") : adl.AEXSiteTitle.Add("T") : adl.AEXAutoChase.Add(False)
+            For i As Integer = 0 To 5
+                server.Files("f" & i & ".zip") = server.Files("pack.zip")
+                adl.ADLlinks.Add(server.Root & "f" & i & ".zip") : adl.ADLlabels.Add("L") : adl.ADLfullPaths.Add("")
+                adl.ADLsiteIDs.Add("DefaultSite") : adl.ADLSiteTitle.Add("T")
+            Next
+            adl.Show()
+            adl.NumThreads = 1
+            Dim answer As Timer = Answering("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Cancel)
+            CallMember(adl, "Button1_Click", Nothing, Nothing)
+            Dim freed As Boolean = PumpUntil(Function() Status(Row(adl, server.Root & "f0.zip")) = "Completed", 30000)
+            CallMember(adl, "ButtonExit_Click", Nothing, Nothing)
+            PumpUntil(Function() False, 1500)
+            answer.Stop()
+            adl.Timer1.Stop()
+            Assert.True(freed)
+            Assert.Equal("Waiting", Status(Row(adl, server.Root & "f5.zip")))
             adl.Close()
         End Using
     End Sub
