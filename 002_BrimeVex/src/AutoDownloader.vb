@@ -908,6 +908,8 @@ Public Class AutoDownloader
         Dim CTEntry As DictionaryEntry
         Dim aTask As Threading.Thread
 
+        ' No tick may start new threads once the running ones are aborted.
+        Timer1.Stop()
         For Each CTEntry In CurrentTasks
             aTask = CTEntry.Value
             If aTask.IsAlive Then
