@@ -322,30 +322,33 @@ Public Class AutoDownloader
         '********loop thru the CurrentTasks hash to update the LV again******
         Dim ctentry As DictionaryEntry
         numDLing = 0
-        For Each ctentry In CurrentTasks.Clone
-            aTask = ctentry.Value
-            ' CurrentTasks maps a list row to its thread. A thread that is no longer running gives
-            ' up its slot and its server reservation here, in case dlCompleted did not.
-            If aTask.IsAlive Then
-                numDLing += 1
-            Else
-                Dim removerow As Integer
-                removerow = ctentry.Key
-                Try
-                    CurrentTasks.Remove(ctentry.Key)
-                Catch ex As Exception
-                    'its not there
-                End Try
-                'make sure the read-tag is also taken care of
-                If ServerContention.Contains(System.IO.Path.GetDirectoryName(ListViewDLMonitor.Items(removerow).SubItems(4).Text)) Then
+        ' dlCompleted removes entries from the download threads under the same lock.
+        SyncLock (CurrentTasks)
+            For Each ctentry In CurrentTasks.Clone
+                aTask = ctentry.Value
+                ' CurrentTasks maps a list row to its thread. A thread that is no longer running gives
+                ' up its slot and its server reservation here, in case dlCompleted did not.
+                If aTask.IsAlive Then
+                    numDLing += 1
+                Else
+                    Dim removerow As Integer
+                    removerow = ctentry.Key
                     Try
-                        ServerContention.Remove(System.IO.Path.GetDirectoryName(ListViewDLMonitor.Items(removerow).SubItems(4).Text))
+                        CurrentTasks.Remove(ctentry.Key)
                     Catch ex As Exception
-                        'do nothing
+                        'its not there
                     End Try
+                    'make sure the read-tag is also taken care of
+                    If ServerContention.Contains(System.IO.Path.GetDirectoryName(ListViewDLMonitor.Items(removerow).SubItems(4).Text)) Then
+                        Try
+                            ServerContention.Remove(System.IO.Path.GetDirectoryName(ListViewDLMonitor.Items(removerow).SubItems(4).Text))
+                        Catch ex As Exception
+                            'do nothing
+                        End Try
+                    End If
                 End If
-            End If
-        Next
+            Next
+        End SyncLock
         'update time, nos
         If StatusBarPanelTasks.Text <> CType(numDLing, String) Then
             StatusBarPanelTasks.Text = CType(numDLing, String)
@@ -651,38 +654,40 @@ Public Class AutoDownloader
         Dim row, n As Integer
         Dim isNew As Boolean
         If ListViewDLMonitor.Items.Count < 1 Then Exit Sub
-        While CurrentTasks.Count < NumThreads And nt.N < maxTasks
-            row = FindNextNewTask()
-            isNew = row >= 0
-            If Not isNew Then row = FIndRetryTask()
-            If row < 0 Then Exit While
-            n = nt.N
-            nt.IncrementN()
-            With ListViewDLMonitor.Items(row)
-                dl(n) = New dlThread(n, .SubItems(2).Text, row)
-                dl(n).URL = .SubItems(4).Text
-                dl(n).LinkLabel = .Text
-                dl(n).Referer = .SubItems(12).Text
-                dl(n).AEXref = .SubItems(10).Text
-                dl(n).DLSite = mainForm.sh("TheRoot" & .SubItems(11).Text & System.IO.Path.DirectorySeparatorChar & .SubItems(1).Text)
-                dl(n).BuffSize = BufferSize
-                dl(n).MaxTries = RetryCount
-                lvu.UpdateRow(row, 17, n.ToString)
-                If isNew AndAlso NewURL(dl(n).URL) = False Then
-                    dl(n).DLDstatus = dlThread.DLstatus.DuplicateURL
-                    dl(n).DlDone = True
-                    lvu.UpdateRow(row, 3, "DuplicateURL", ImageIndex.Failed, Color.LightGray)
-                Else
-                    dl_t = New Threading.Thread(AddressOf dl(n).dlStart)
-                    dl(n).FilePath = AddFile(dl_t, .SubItems(5).Text)
-                    AddHandler dl(n).dlCompleted, AddressOf dlCompleted
-                    If dl(n).DldType = dlThread.DlType.ClipRTF Then dl_t.SetApartmentState(Threading.ApartmentState.STA)
-                    CurrentTasks(row) = dl_t
-                    lvu.UpdateRow(row, 3, "Started", ImageIndex.Active, Color.PaleGreen)
-                    dl_t.Start()
-                End If
-            End With
-        End While
+        SyncLock (CurrentTasks)
+            While CurrentTasks.Count < NumThreads And nt.N < maxTasks
+                row = FindNextNewTask()
+                isNew = row >= 0
+                If Not isNew Then row = FIndRetryTask()
+                If row < 0 Then Exit While
+                n = nt.N
+                nt.IncrementN()
+                With ListViewDLMonitor.Items(row)
+                    dl(n) = New dlThread(n, .SubItems(2).Text, row)
+                    dl(n).URL = .SubItems(4).Text
+                    dl(n).LinkLabel = .Text
+                    dl(n).Referer = .SubItems(12).Text
+                    dl(n).AEXref = .SubItems(10).Text
+                    dl(n).DLSite = mainForm.sh("TheRoot" & .SubItems(11).Text & System.IO.Path.DirectorySeparatorChar & .SubItems(1).Text)
+                    dl(n).BuffSize = BufferSize
+                    dl(n).MaxTries = RetryCount
+                    lvu.UpdateRow(row, 17, n.ToString)
+                    If isNew AndAlso NewURL(dl(n).URL) = False Then
+                        dl(n).DLDstatus = dlThread.DLstatus.DuplicateURL
+                        dl(n).DlDone = True
+                        lvu.UpdateRow(row, 3, "DuplicateURL", ImageIndex.Failed, Color.LightGray)
+                    Else
+                        dl_t = New Threading.Thread(AddressOf dl(n).dlStart)
+                        dl(n).FilePath = AddFile(dl_t, .SubItems(5).Text)
+                        AddHandler dl(n).dlCompleted, AddressOf dlCompleted
+                        If dl(n).DldType = dlThread.DlType.ClipRTF Then dl_t.SetApartmentState(Threading.ApartmentState.STA)
+                        CurrentTasks(row) = dl_t
+                        lvu.UpdateRow(row, 3, "Started", ImageIndex.Active, Color.PaleGreen)
+                        dl_t.Start()
+                    End If
+                End With
+            End While
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -907,10 +912,16 @@ Public Class AutoDownloader
         'stop all download
         Dim CTEntry As DictionaryEntry
         Dim aTask As Threading.Thread
+        Dim tasks As Hashtable
 
         ' No tick may start new threads once the running ones are aborted.
         Timer1.Stop()
-        For Each CTEntry In CurrentTasks
+        ' A copy taken under the lock, as a finishing thread removes its entry meanwhile; an
+        ' aborted thread may still need the lock, so it is not held while aborting.
+        SyncLock (CurrentTasks)
+            tasks = CurrentTasks.Clone
+        End SyncLock
+        For Each CTEntry In tasks
             aTask = CTEntry.Value
             If aTask.IsAlive Then
                 aTask.Abort()
