@@ -42,7 +42,9 @@ Public Class FirstPageSetter
     Public Sub New(ByVal registryPath As String, ByVal formName As String)
         _RegPath = registryPath
         _FormName = formName
-        Key = Registry.LocalMachine.CreateSubKey(_RegPath & _FormName)
+        ' The first page is the user's own, so it is kept where a user without administrator rights
+        ' can write it.
+        Key = Registry.CurrentUser.CreateSubKey(_RegPath & _FormName)
     End Sub
 
     Public Sub SaveFirstNodePth()

@@ -60,7 +60,8 @@ Friend Class ParamSettingStore
         _RegPath = registryPath
         _FormName = formName
         ' The path is joined with no separator, so registryPath needs its own trailing backslash.
-        Key = Registry.LocalMachine.CreateSubKey(_RegPath & _FormName)
+        ' Kept for the user, where one without administrator rights can write them.
+        Key = Registry.CurrentUser.CreateSubKey(_RegPath & _FormName)
     End Sub
 
     ''' <summary>

@@ -235,6 +235,7 @@ Public Class LinkExplorerTests
             Dim saved As New ParamSettingStore("Software\BrimeVex-InternetClipper\", "AutoDownloader")
             saved.RetrieveParameters()
             Assert.Equal("1 4", saved.RetryCount & " " & saved.NumThreads)
+            Assert.Equal(4, Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\BrimeVex-InternetClipper\AutoDownloader").GetValue("NumThreads"))
             saved.RetryCount = 2 : saved.NumThreads = 6 : saved.SaveParameters()
             adl.Close()
         End Using

@@ -224,11 +224,12 @@ Public Class MainWindowTests
             Dim first As New FirstPageSetter(key, "FirstNode")
             first.RetrieveFirstNodePth()
             Assert.Equal("News\SiteA", first.FirstNodePath)
+            Assert.Equal("News\SiteA", Registry.CurrentUser.OpenSubKey(key & "FirstNode").GetValue("FirstPage"))
             CallMember(f2, "ShowFirstPage", first.FirstNodePath)
             Assert.Equal("SiteA", CType(GetMember(f2, "TheSite"), Site).ID)
             Assert.True(Shown(f2, a))
         Finally
-            Registry.LocalMachine.DeleteSubKeyTree(key)
+            Registry.CurrentUser.DeleteSubKeyTree(key)
         End Try
     End Sub
 
