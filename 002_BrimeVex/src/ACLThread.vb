@@ -46,8 +46,8 @@ Public Class ACLThread
     '3 GetPage()
     '4 No File Type included
     Public Sub ACLwpStatusHandler(ByVal status As Integer)
-        ' Only status 3 does any work; every other code leaves ACLDone False and raises
-        ' nothing.
+        ' Status 3 clips the page; a cancelled request ends the task as Failed. Every other code
+        ' leaves ACLDone False and raises nothing.
         Me.ACLDone = False
         If status = 3 Then
             Try
@@ -109,6 +109,10 @@ Public Class ACLThread
                 Me.ACLDone = True
                 RaiseEvent ACLCompleted(ID, LVline)
             End Try
+        ElseIf status = WebPage.wpStatus.RequestCancelled Then
+            Me.tc.DLDstatus = dlThread.DLstatus.Failed
+            Me.ACLDone = True
+            RaiseEvent ACLCompleted(ID, LVline)
         End If
     End Sub
 
@@ -187,6 +191,9 @@ Public Class ACLThread
             wp.GetPage()
         Catch
             MsgBox("Error reading URL")
+            Me.tc.DLDstatus = dlThread.DLstatus.Failed
+            Me.ACLDone = True
+            RaiseEvent ACLCompleted(ID, LVline)
         End Try
 
     End Sub
