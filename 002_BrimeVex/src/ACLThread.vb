@@ -91,6 +91,8 @@ Public Class ACLThread
                             End Try
 
                         End If
+                        ' The box keeps its own copy of a pasted picture.
+                        If Not bitmap1 Is Nothing Then bitmap1.Dispose()
                     Next i
                 End If
 
