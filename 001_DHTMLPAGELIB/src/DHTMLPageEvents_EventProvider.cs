@@ -49,7 +49,8 @@ namespace DHTMLPAGELIB
             lock(this)
             {
                 int index = 0;
-                int count = m_aEventSinkHelpers.Count;
+                // The list is null before the first add and after the last remove: nothing to remove.
+                int count = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
                 DHTMLPageEvents_SinkHelper helper;
                 while(index < count)
                 {
@@ -95,7 +96,8 @@ namespace DHTMLPAGELIB
             lock(this)
             {
                 int index = 0;
-                int count = m_aEventSinkHelpers.Count;
+                // The list is null before the first add and after the last remove: nothing to remove.
+                int count = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
                 DHTMLPageEvents_SinkHelper helper;
                 while(index < count)
                 {
