@@ -429,6 +429,8 @@ Public Class AutoDownloader
                 ps.ArticleTitle = Me.ACLlabels(i).ToString
                 ps.Key_Word = mainForm.KeyWord
                 Dim tmpsh As Site = mainForm.sh("TheRoot" & ACLfullPaths(i).ToString & System.IO.Path.DirectorySeparatorChar & ACLsiteIDs(i).ToString)
+                ' A site made by GO is not in the tree; it is the main window's site.
+                If tmpsh Is Nothing Then tmpsh = mainForm.TheSite
                 pfn = ps(PathSolver.Auto_Action.AutoClip, tmpsh)
 
                 'status 
@@ -553,6 +555,7 @@ Public Class AutoDownloader
             ps.Key_Word = mainForm.KeyWord
             Debug.WriteLine("Webpage title set at ExpandAEXList: " & AEXSiteTitle(ref).ToString)
             Dim tmpsh As Site = mainForm.sh("TheRoot" & Me.AEXfullPaths(ref).ToString & System.IO.Path.DirectorySeparatorChar & Me.AEXsiteIDs(ref).ToString)
+            If tmpsh Is Nothing Then tmpsh = mainForm.TheSite
             picFilePath = ps(PathSolver.Auto_Action.AutoExplorer, tmpsh)
             minPicH = tmpsh.MinimumPictureHeight
             minPicW = tmpsh.MinimumPictureWidth
@@ -598,6 +601,7 @@ Public Class AutoDownloader
                 ps.ArticleTitle = Me.ADLlabels(i).ToString
                 ps.Key_Word = mainForm.KeyWord
                 tmpSH = mainForm.sh("TheRoot" & Me.ADLfullPaths(i).ToString & System.IO.Path.DirectorySeparatorChar & Me.ADLsiteIDs(i).ToString)
+                If tmpSH Is Nothing Then tmpSH = mainForm.TheSite
                 pfn = ps(PathSolver.Auto_Action.AutoDownload, tmpSH)
                 minPicH = tmpSH.MinimumPictureHeight
                 minPicW = tmpSH.MinimumPictureWidth
@@ -669,6 +673,7 @@ Public Class AutoDownloader
                     dl(n).Referer = .SubItems(12).Text
                     dl(n).AEXref = .SubItems(10).Text
                     dl(n).DLSite = mainForm.sh("TheRoot" & .SubItems(11).Text & System.IO.Path.DirectorySeparatorChar & .SubItems(1).Text)
+                    If dl(n).DLSite Is Nothing Then dl(n).DLSite = mainForm.TheSite
                     dl(n).BuffSize = BufferSize
                     dl(n).MaxTries = RetryCount
                     lvu.UpdateRow(row, 17, n.ToString)

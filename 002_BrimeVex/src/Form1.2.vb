@@ -57,7 +57,7 @@ Partial Public Class Form1
     Private Clipper As New TextClipper
     Private LExplorer As New LinkExplorer
     Private wpAccessed As Boolean = False
-    Private TheSite As New Site
+    Friend TheSite As New Site
     Friend DefaultSite As New Site
     Private TheRoot As New Category     'this has to be here as the hashtable approach depends on works. 
     Private cp As New CurrentPage     'this stores the navigated pages data. (no need to rebind the webbrowser).

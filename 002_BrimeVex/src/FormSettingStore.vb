@@ -26,8 +26,8 @@ Public Class FormSettingStore
         _RegPath = registryPath
         _FormName = formName
         ' The path is joined with no separator, so registryPath needs its own trailing backslash.
-        ' Writing under LocalMachine usually needs administrator rights.
-        Key = Registry.LocalMachine.CreateSubKey(_RegPath & _FormName)
+        ' Kept for the user, where one without administrator rights can write them.
+        Key = Registry.CurrentUser.CreateSubKey(_RegPath & _FormName)
         System.Diagnostics.Debug.WriteLine(_RegPath & _FormName)
     End Sub
 

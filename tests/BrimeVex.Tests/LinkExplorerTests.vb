@@ -223,6 +223,28 @@ Public Class LinkExplorerTests
     End Sub
 
     <Fact>
+    Public Sub TheFilesOfAPageOpenedByGoAreSavedUnderTheSiteGoMade()
+        Using server As PageServer = NewServer()
+            NewWorkFolder()
+            Dim f As New Form1
+            f.LoadSiteTree()
+            SetMember(f, "TheSite", f.sh("TheRoot/DefaultSite"))
+            CallMember(f, "PageController", server.Root & "page3.html", Form1.PageRequest.NewURL)
+            Assert.True(PumpUntil(Function() CStr(GetMember(f, "URLOnBrowser")) = server.Root & "page3.html"))
+            f.TextBoxSiteURL.Text = server.Root & "index.html"
+            CallMember(f, "ButtonGO_Click", f.ButtonGO, EventArgs.Empty)
+            Assert.True(PumpUntil(Function() CStr(GetMember(f, "URLOnBrowser")) = server.Root & "index.html"))
+            CallMember(f, "ButtonExplorer_Click", f.BtnExplore, EventArgs.Empty)
+            Dim handle As IntPtr = Explorer(f).ListView1.Handle
+            CallMember(f, "ButtonDLAllFiles_Click", Nothing, Nothing)
+            Dim adl As AutoDownloader = GoDownloader(f)
+            Dim made As String = CType(GetMember(f, "TheSite"), Site).ID
+            Assert.Contains(Path.DirectorySeparatorChar & made & Path.DirectorySeparatorChar, Row(adl, server.Root & "pack.zip").SubItems(5).Text)
+            adl.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RemoveTakesEverySelectedRowOffItsQueue()
         Using server As PageServer = NewServer()
             Dim f As Form1 = Explored(server)

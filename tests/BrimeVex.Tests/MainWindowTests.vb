@@ -34,7 +34,7 @@ Public Class MainWindowTests
         Return Shown(f, url)
     End Function
 
-    ''' <summary>A key of its own under HKLM, deleted by the caller.</summary>
+    ''' <summary>A key of its own under HKCU, deleted by the caller.</summary>
     Private Shared Function TestKey() As String
         Return "Software\BrimeVex-Tests\" & Guid.NewGuid().ToString("N") & "\"
     End Function
@@ -252,7 +252,7 @@ Public Class MainWindowTests
             other.ApplySettings(f3)
             Assert.Equal(size, f3.Size)
         Finally
-            Registry.LocalMachine.DeleteSubKeyTree(key)
+            Registry.CurrentUser.DeleteSubKeyTree(key)
         End Try
     End Sub
 
