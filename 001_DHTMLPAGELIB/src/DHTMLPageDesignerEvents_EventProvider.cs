@@ -12,14 +12,12 @@ namespace DHTMLPAGELIB
 
         private void Init()
         {
-            UCOMIConnectionPoint tmp;
             Guid tmpGuid;
             tmpGuid = new Guid(new byte[] {
                                               0xcc, 0x0c, 0x29, 0x90, 0x7d, 0xf2, 0xd0, 0x11,
                                               0x80, 0x31, 0x00, 0xc0, 0x4f, 0xb6, 0xc7, 0x01
                                           });
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-            m_ConnectionPoint = (UCOMIConnectionPoint)tmp;
+            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out m_ConnectionPoint);
             // The connection point and sink list are created together in Init.
             m_aEventSinkHelpers = new ArrayList();
         }

@@ -16,14 +16,12 @@ namespace DHTMLPAGELIB
         /// </summary>
         private void Init()
         {
-            UCOMIConnectionPoint tmp;
             Guid tmpGuid;
             tmpGuid = new Guid(new byte[] {
                                               0xb7, 0xa7, 0x12, 0x90, 0x6e, 0xf5, 0xd0, 0x11,
                                               0x80, 0x43, 0x00, 0xc0, 0x4f, 0xb6, 0xc7, 0x01
                                           });
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-            m_ConnectionPoint = (UCOMIConnectionPoint)tmp;
+            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out m_ConnectionPoint);
             m_aEventSinkHelpers = new ArrayList();
         }
         public void add_Unload(DHTMLPageEvents_UnloadEventHandler handler)
