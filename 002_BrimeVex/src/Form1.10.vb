@@ -45,7 +45,7 @@ Partial Public Class Form1
         FillCount += 1
         'IMPORTANT: If you want to get all the links, set SelectedBodyHTML to nothing
         Dim index As Integer
-        Dim Extention As String
+        Dim Extension As String
 
         With LExplorer.ListView1
             ' Whole-document anchors are read only when no area is selected and the browser still
@@ -110,32 +110,32 @@ Partial Public Class Form1
                     .Items.Add(HyperLinkText(index).ToString)
                     Dim f As Integer = HyperLinkItems(index).ToString.LastIndexOf(".")
                     If f > 0 Then
-                        Extention = HyperLinkItems(index).ToString.Substring(f, HyperLinkItems(index).ToString.Length - f)
+                        Extension = HyperLinkItems(index).ToString.Substring(f, HyperLinkItems(index).ToString.Length - f)
                     Else
-                        Extention = "N/A"
+                        Extension = "N/A"
                     End If
                     ' The six characters include the dot, so ".jpeg" and ".html" pass, while the
                     ' query example above becomes "N/A".
-                    If Extention.Length > 6 Then
-                        Extention = "N/A"
+                    If Extension.Length > 6 Then
+                        Extension = "N/A"
                     End If
                     ' Subitem 1 holds the extension that sort by type uses, and subitem 2 holds
                     ' the URL that every queue button reads.
-                    .Items(index).SubItems.Add(Extention)
+                    .Items(index).SubItems.Add(Extension)
                     .Items(index).SubItems.Add(HyperLinkItems(index).ToString)
                     ' Only all-lower or all-upper spellings match, so ".Jpg" or ".jpeg" fall
                     ' through to index 7.
-                    If Extention = ".JPG" Or Extention = ".jpg" Or Extention = ".GIF" Or Extention = ".gif" Or Extention = ".BMP" Or Extention = ".bmp" Then
+                    If Extension = ".JPG" Or Extension = ".jpg" Or Extension = ".GIF" Or Extension = ".gif" Or Extension = ".BMP" Or Extension = ".bmp" Then
                         .Items(index).ImageIndex = 1
-                    ElseIf Extention = ".htm" OrElse Extention = ".HTM" OrElse Extention = ".html" OrElse Extention = ".HTML" Then
+                    ElseIf Extension = ".htm" OrElse Extension = ".HTM" OrElse Extension = ".html" OrElse Extension = ".HTML" Then
                         .Items(index).ImageIndex = 2
-                    ElseIf Extention = ".wmv" Or Extention = ".WMV" Or Extention = ".MPEG" Or Extention = ".mpeg" Or Extention = ".AVI" Or Extention = ".avi" Or Extention = ".RM" Or Extention = ".rm" Then
+                    ElseIf Extension = ".wmv" Or Extension = ".WMV" Or Extension = ".MPEG" Or Extension = ".mpeg" Or Extension = ".AVI" Or Extension = ".avi" Or Extension = ".RM" Or Extension = ".rm" Then
                         .Items(index).ImageIndex = 3 'WMV
-                    ElseIf Extention = ".MP3" Or Extention = ".mp3" Or Extention = ".MP4" Or Extention = ".mp4" Or Extention = ".WAV" Or Extention = ".wav" Then
+                    ElseIf Extension = ".MP3" Or Extension = ".mp3" Or Extension = ".MP4" Or Extension = ".mp4" Or Extension = ".WAV" Or Extension = ".wav" Then
                         .Items(index).ImageIndex = 4 'Music
-                    ElseIf Extention = ".ZIP" Or Extention = ".zip" Or Extention = ".LZH" Or Extention = ".lzh" Or Extention = ".LHA" Or Extention = ".lha" Then
+                    ElseIf Extension = ".ZIP" Or Extension = ".zip" Or Extension = ".LZH" Or Extension = ".lzh" Or Extension = ".LHA" Or Extension = ".lha" Then
                         .Items(index).ImageIndex = 5 'Zip
-                    ElseIf Extention.EndsWith("/") Or Extention = ".aspx" Or Extention = ".ASPX" Then
+                    ElseIf Extension.EndsWith("/") Or Extension = ".aspx" Or Extension = ".ASPX" Then
                         .Items(index).ImageIndex = 6 'Asp.net
                     Else
                         .Items(index).ImageIndex = 7 'Other
