@@ -402,8 +402,7 @@ Partial Public Class Form1
                 ' When the explorer was showing a different page than the browser, switching back
                 ' loads that page in the browser.
                 If Me.URLToSync <> URLOnBrowser Then
-                    Dim p As PageRequest = PageRequest.BrowserRequest
-                    PageController(wp.URL, p)
+                    PageController(wp.URL, PageRequest.BrowserRequest)
                 End If
 
             Else 'Open the Link Explorer
@@ -423,8 +422,7 @@ Partial Public Class Form1
         LExplorer.PanelLinkController.Hide()
         PanelBrowserControl.Show()
         Me.WebBrowser1.Show()
-        Dim p As PageRequest = PageRequest.LinkExpDone
-        PageController(Nothing, p)
+        PageController(Nothing, PageRequest.LinkExpDone)
     End Sub
 
     Private Sub ButtonDLAllFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
