@@ -66,7 +66,7 @@ Partial Public Class Form1
                         Else
                             If hls.innerHTML IsNot Nothing Then
                                 HyperLinkItems.Add(hls.href)
-                                HyperLinkText.Add(GetImgSrc(hls.innerHTML.ToString))
+                                HyperLinkText.Add(GetImgSrc(hls.innerHTML))
                             End If
                         End If
 
