@@ -205,7 +205,7 @@ Partial Public Class Form1
         End With
 
     End Sub
-    Private Sub TurnRFTOn()
+    Private Sub TurnRTFOn()
         LExplorer.RB_RTF.Checked = True
     End Sub
     Private Sub TurnHTMLOn()
