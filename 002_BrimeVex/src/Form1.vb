@@ -356,7 +356,7 @@ Partial Public Class Form1
 
     Private MacroActionAutoExp As Boolean
     Private MacroActionAutoChase As Boolean
-    Private MacroChaseLable As String
+    Private MacroChaseLabel As String
 
     Private Macro1TaskPerServer As Boolean
     Private MacroBufferSize As Integer
