@@ -80,8 +80,8 @@ Public Class ListViewItemComparer
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         ' With StopCompare set, Nothing is returned as Integer 0, so every pair compares equal.
         If Not _StopCompare Then
-            Dim TempSngA As Decimal
-            Dim TempSngB As Decimal
+            Dim TempDecA As Decimal
+            Dim TempDecB As Decimal
             Dim TempStrA As String
             Dim TempStrB As String
             Dim listX As ListViewItem
@@ -94,16 +94,16 @@ Public Class ListViewItemComparer
             ' such as "n/a", count as 0 and sort among real zeros.
             If Numeric Then
                 Try
-                    TempSngA = Decimal.Parse(listX.SubItems(Column).Text)
+                    TempDecA = Decimal.Parse(listX.SubItems(Column).Text)
                 Catch
-                    TempSngA = 0
+                    TempDecA = 0
                 End Try
                 Try
-                    TempSngB = Decimal.Parse(listY.SubItems(Column).Text)
+                    TempDecB = Decimal.Parse(listY.SubItems(Column).Text)
                 Catch
-                    TempSngB = 0
+                    TempDecB = 0
                 End Try
-                Compare = Decimal.Compare(TempSngA, TempSngB)
+                Compare = Decimal.Compare(TempDecA, TempDecB)
             Else
                 ' A missing subitem counts as a single space, so it sorts before most text.
                 Try
