@@ -556,11 +556,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CopyData(ByVal FromStream As Stream, ByVal ToStream As Stream)
-        Dim buffer1(4095) As Byte
-        Dim num1 As Integer = FromStream.Read(buffer1, 0, buffer1.Length)
-        While num1 > 0
-            ToStream.Write(buffer1, 0, num1)
-            num1 = FromStream.Read(buffer1, 0, buffer1.Length)
+        Dim buffer(4095) As Byte
+        Dim bytesRead As Integer = FromStream.Read(buffer, 0, buffer.Length)
+        While bytesRead > 0
+            ToStream.Write(buffer, 0, bytesRead)
+            bytesRead = FromStream.Read(buffer, 0, buffer.Length)
         End While
     End Sub
 
