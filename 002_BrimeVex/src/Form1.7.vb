@@ -250,8 +250,7 @@ Partial Public Class Form1
         If FirstPage.FirstNodePath Is Nothing Then
             WebBrowser1.Navigate("http://vendor.example/BrimeVex/product_version.htm")
         Else
-            Dim fisrtPath As String = FirstPage.FirstNodePath
-            ShowFirstPage(fisrtPath)
+            ShowFirstPage(FirstPage.FirstNodePath)
         End If
 
 
@@ -419,8 +418,7 @@ Partial Public Class Form1
         PageController(cp.URL, PageRequest.NewURL)
         ButtonGO.Enabled = False
 
-        Dim tempSite As Site = ValidateNewSite()
-        TheSite = tempSite
+        TheSite = ValidateNewSite()
 
         LabelSiteID.Text = TheSite.ID
         LvMacroFavorites.Items.Clear()
