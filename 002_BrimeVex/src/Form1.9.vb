@@ -243,7 +243,7 @@ Partial Public Class Form1
         ' branch and becomes 400x200, with Top = 55 + (300 - 200) / 2 = 105.
         With Clipper.PictureBox1
             Dim width As Integer = Clipper.PanelPicture.Width
-            Dim hight As Integer = Clipper.PanelPicture.Height - 55
+            Dim height As Integer = Clipper.PanelPicture.Height - 55
             Dim Xi As Integer = CInt(PictureWidth.Item(PicturePosition))
             Dim Yi As Integer = CInt(PictureHeight.Item(PicturePosition))
 
@@ -251,14 +251,14 @@ Partial Public Class Form1
             Dim offsetX As Integer = 0
 
             Try
-                If width / Xi > hight / Yi Then
-                    'the width could shrink too much, hight will be the limiting factor
-                    .Height = hight
-                    .Width = CInt(Xi * hight / Yi)
+                If width / Xi > height / Yi Then
+                    'the width could shrink too much, height will be the limiting factor
+                    .Height = height
+                    .Width = CInt(Xi * height / Yi)
                     ' Only Left is centred here. Top keeps the 55 set in GotPicture.
                     .Left = CInt(offsetX + (Clipper.PanelPicture.Width - .Width) / 2)
                 Else
-                    'the hight could shrink too much, width will be the limiting factor
+                    'the height could shrink too much, width will be the limiting factor
                     .Width = width
                     .Height = CInt(Yi * width / Xi)
                     ' Only Top is centred here. Left keeps the 0 set in GotPicture.
