@@ -322,8 +322,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ButtonFileTypeSelectionDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFileTypeSelectionDone.Click
-        Dim req As PageRequest
-
         If Not CheckBoxHTML.Checked AndAlso Not CheckBoxText.Checked AndAlso Not CheckBoxPictures.Checked _
             AndAlso Not CheckBoxLinks.Checked Then
             MsgBox("No clipping objects selected.")
@@ -381,8 +379,7 @@ Partial Public Class Form1
         Clipper.PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
         Me.Refresh()
 
-        req = PageRequest.TextClip
-        PageController(URLOnBrowser, req)
+        PageController(URLOnBrowser, PageRequest.TextClip)
 
     End Sub
 
@@ -628,7 +625,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ButtonTextCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim req As PageRequest
         Clipper.PanelTextClipper.Hide()
 
         Clipper.PanelClipperControl.Hide()
@@ -638,9 +634,8 @@ Partial Public Class Form1
 
         HyperLinkItems = Nothing
         HyperLinkText = Nothing
-        req = PageRequest.TextClipDone
         ' Ends clipping mode, and the shared page lists are released above.
-        PageController(Nothing, req)
+        PageController(Nothing, PageRequest.TextClipDone)
     End Sub
 
     Private Sub ButtonFormatBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
