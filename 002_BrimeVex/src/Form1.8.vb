@@ -112,10 +112,10 @@ Partial Public Class Form1
                 ' If the document or its body cannot be read, the method returns here. ButtonClip
                 ' and ButtonExplorer then stay disabled and PrevURL is cleared.
                 Try
-                    Dim ww As Boolean
+                    Dim hasBody As Boolean
                     Doc = WebBrowser1.Document
                     If Doc.body.outerHTML IsNot Nothing Then
-                        ww = True
+                        hasBody = True
                     End If
                 Catch ex As Exception
                     PrevURL = Nothing
