@@ -115,8 +115,8 @@ Partial Public Class Form1
                 ADl.Show()
             End If
         Catch ex As Exception
-            ' 16 shows the critical icon, and the method name is the title.
-            MsgBox(ex.Message, 16, "LinkLabelAEXgo_LinkClicked")
+            ' The method name is the title.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "LinkLabelAEXgo_LinkClicked")
         End Try
     End Sub
 
@@ -144,8 +144,7 @@ Partial Public Class Form1
                 Next
             End If
 
-            ' 1 is View.Details.
-            .View = 1
+            .View = View.Details
             .EndUpdate()
         End With
 
@@ -228,11 +227,10 @@ Partial Public Class Form1
 
         If Me.NeedsToWaitPageLoad Then
             Do While ExitLoop = False
-                ' 6 is Yes and 2 is Cancel, which ends the run. No asks again, so the user can load
-                ' the right page first.
+                ' Cancel ends the run. No asks again, so the user can load the right page first.
                 Dim aPageReply As MsgBoxResult = MsgBox("Is the page you want run Macro on?", MsgBoxStyle.YesNoCancel)
-                If aPageReply = 6 Then ExitLoop = True
-                If aPageReply = 2 Then
+                If aPageReply = MsgBoxResult.Yes Then ExitLoop = True
+                If aPageReply = MsgBoxResult.Cancel Then
                     Me.OnMacro = False
                     Exit Sub
                 End If
@@ -343,8 +341,8 @@ ConfirmSelection:
         Me.ComboBoxKeyWord.Text = Me.KeyWord
         Dim aReply As MsgBoxResult = MsgBox("Please confirm your selection. Continue?", MsgBoxStyle.YesNo)
 
-        ' 7 is No. The keyword set for the macro is cleared again.
-        If aReply = 7 Then
+        ' On No, the keyword set for the macro is cleared again.
+        If aReply = MsgBoxResult.No Then
             Me.OnMacro = False
             Me.ComboBoxKeyWord.Text = Nothing
             Me.KeyWord = Nothing
