@@ -366,7 +366,7 @@ ConfirmSelection:
     Private Function DateGenerator(ByVal stringWithdate As String) As String
 
         Dim DayTarget As DateTime
-        Dim ProductDate As String
+        Dim paddedDay As String
         Dim shortdd As String
         Dim shortEEE As String
         Dim EEE As String
@@ -375,7 +375,7 @@ ConfirmSelection:
         Dim MMM As String
         Dim yy As String
         Dim yyyy As String
-        Dim dd As String
+        Dim MMMM As String
 
         Dim DayToday As DateTime = Today
         Dim DayTargetMatch As Match
@@ -446,17 +446,17 @@ ConfirmSelection:
         End If
 
         ' Day and month names come from the current culture, not from the en-CA culture below.
-        ProductDate = String.Format("{0:dd}", DayTarget)
+        paddedDay = String.Format("{0:dd}", DayTarget)
         ' The leading zero is stripped, so "05" becomes "5"; two-digit days are unchanged.
-        shortdd = ProductDate.TrimStart("0")
+        shortdd = paddedDay.TrimStart("0")
         shortEEE = String.Format("{0:ddd}", DayTarget)
         EEE = String.Format("{0:dddd}", DayTarget)
         shortmm = String.Format("{0:MM}", DayTarget)
         shortMMM = shortmm.TrimStart("0")
         MMM = String.Format("{0:MMM}", DayTarget)
 
-        ' Despite its name, dd holds the full month name used for ##mmmm and ##MMMM.
-        dd = String.Format("{0:MMMM}", DayTarget)
+        ' MMMM holds the full month name used for ##mmmm and ##MMMM.
+        MMMM = String.Format("{0:MMMM}", DayTarget)
         yy = String.Format("{0:yy}", DayTarget)
         yyyy = String.Format("{0:yyyy}", DayTarget)
         Dim ci As System.Globalization.CultureInfo _
@@ -488,16 +488,16 @@ ConfirmSelection:
             TheReformattedString = rxDD.Replace(TheReformattedString, shortdd)
         End If
         If stringWithdate.IndexOf("##0d") >= 0 Then
-            TheReformattedString = rx0D.Replace(TheReformattedString, ProductDate)
+            TheReformattedString = rx0D.Replace(TheReformattedString, paddedDay)
         End If
 
         ' Longer tokens are replaced before their prefixes. Running "##mm" first would turn
         ' "##mmmm" into a month number followed by "mm". The same holds for ##yyyy/##yy,
         ' ##uuuu/##uu and ##dddd/##ddd. String.Replace is case-sensitive, so ##mmm and ##MMM are
         ' separate tokens.
-        TheReformattedString = TheReformattedString.Replace("##mmmm", dd)
+        TheReformattedString = TheReformattedString.Replace("##mmmm", MMMM)
         TheReformattedString = TheReformattedString.Replace("##mmm", MMM)
-        TheReformattedString = TheReformattedString.Replace("##MMMM", dd.ToUpper)
+        TheReformattedString = TheReformattedString.Replace("##MMMM", MMMM.ToUpper)
         TheReformattedString = TheReformattedString.Replace("##MMM", MMM.ToUpper)
 
         TheReformattedString = TheReformattedString.Replace("##mm", shortMMM)
