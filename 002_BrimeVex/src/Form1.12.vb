@@ -55,7 +55,7 @@ Partial Public Class Form1
                         index += 1
                         ' Once the end tags run out, the remaining opening tags are left
                         ' uncolored.
-                        If index >= matchEndA.Count Then GoTo 55
+                        If index >= matchEndA.Count Then GoTo ResetCaret
                         tMatch = rTagEnd.Match(SourceViewer.Text, matchEndA(index).Index)
                         If tMatch.Success Then
                             endTagIndex = tMatch.Index
@@ -76,7 +76,7 @@ Partial Public Class Form1
                 End If
             End If
         Next
-55:
+ResetCaret:
         ' Puts the caret back at the top so the last colored link is not left selected.
         SourceViewer.SelectionStart = 0
         SourceViewer.SelectionLength = 1
@@ -393,7 +393,7 @@ Partial Public Class Form1
             Dim mIndex As Integer = -1
             ' With no macros there is nothing to update, so the panel stays open and the list is
             ' not rebuilt.
-            If TheSite.Macros Is Nothing Then GoTo 11
+            If TheSite.Macros Is Nothing Then GoTo KeepPanelOpen
             For i As Integer = 0 To TheSite.Macros.Length - 1
                 ' Edit mode finds the macro by the read-only label, so ID and PageURL are never
                 ' changed here.
@@ -432,7 +432,7 @@ Partial Public Class Form1
         PanelMacro.Hide()
         LvMacroFavorites.Items.Clear()
         ShowFavoriteLinks()
-11:
+KeepPanelOpen:
     End Sub
 
     Private Sub ContextMenuEditMacro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContextMenuEditMacro.Click
