@@ -115,8 +115,8 @@ Partial Public Class Form1
                 ADl.Show()
             End If
         Catch ex As Exception
-            ' 16 shows the critical icon, and the method name is the title.
-            MsgBox(ex.Message, 16, "LinkLabelAEXgo_LinkClicked")
+            ' The method name is the title.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "LinkLabelAEXgo_LinkClicked")
         End Try
     End Sub
 
@@ -144,8 +144,7 @@ Partial Public Class Form1
                 Next
             End If
 
-            ' 1 is View.Details.
-            .View = 1
+            .View = View.Details
             .EndUpdate()
         End With
 
@@ -228,11 +227,10 @@ Partial Public Class Form1
 
         If Me.NeedsToWaitPageLoad Then
             Do While ExitLoop = False
-                ' 6 is Yes and 2 is Cancel, which ends the run. No asks again, so the user can load
-                ' the right page first.
+                ' Cancel ends the run. No asks again, so the user can load the right page first.
                 Dim aPageReply As MsgBoxResult = MsgBox("Is the page you want run Macro on?", MsgBoxStyle.YesNoCancel)
-                If aPageReply = 6 Then ExitLoop = True
-                If aPageReply = 2 Then
+                If aPageReply = MsgBoxResult.Yes Then ExitLoop = True
+                If aPageReply = MsgBoxResult.Cancel Then
                     Me.OnMacro = False
                     Exit Sub
                 End If
@@ -343,8 +341,8 @@ ConfirmSelection:
         Me.ComboBoxKeyWord.Text = Me.KeyWord
         Dim aReply As MsgBoxResult = MsgBox("Please confirm your selection. Continue?", MsgBoxStyle.YesNo)
 
-        ' 7 is No. The keyword set for the macro is cleared again.
-        If aReply = 7 Then
+        ' On No, the keyword set for the macro is cleared again.
+        If aReply = MsgBoxResult.No Then
             Me.OnMacro = False
             Me.ComboBoxKeyWord.Text = Nothing
             Me.KeyWord = Nothing
@@ -368,7 +366,7 @@ ConfirmSelection:
     Private Function DateGenerator(ByVal stringWithdate As String) As String
 
         Dim DayTarget As DateTime
-        Dim ProductDate As String
+        Dim paddedDay As String
         Dim shortdd As String
         Dim shortEEE As String
         Dim EEE As String
@@ -377,7 +375,7 @@ ConfirmSelection:
         Dim MMM As String
         Dim yy As String
         Dim yyyy As String
-        Dim dd As String
+        Dim MMMM As String
 
         Dim DayToday As DateTime = Today
         Dim DayTargetMatch As Match
@@ -448,17 +446,17 @@ ConfirmSelection:
         End If
 
         ' Day and month names come from the current culture, not from the en-CA culture below.
-        ProductDate = String.Format("{0:dd}", DayTarget)
+        paddedDay = String.Format("{0:dd}", DayTarget)
         ' The leading zero is stripped, so "05" becomes "5"; two-digit days are unchanged.
-        shortdd = ProductDate.TrimStart("0")
+        shortdd = paddedDay.TrimStart("0")
         shortEEE = String.Format("{0:ddd}", DayTarget)
         EEE = String.Format("{0:dddd}", DayTarget)
         shortmm = String.Format("{0:MM}", DayTarget)
         shortMMM = shortmm.TrimStart("0")
         MMM = String.Format("{0:MMM}", DayTarget)
 
-        ' Despite its name, dd holds the full month name used for ##mmmm and ##MMMM.
-        dd = String.Format("{0:MMMM}", DayTarget)
+        ' MMMM holds the full month name used for ##mmmm and ##MMMM.
+        MMMM = String.Format("{0:MMMM}", DayTarget)
         yy = String.Format("{0:yy}", DayTarget)
         yyyy = String.Format("{0:yyyy}", DayTarget)
         Dim ci As System.Globalization.CultureInfo _
@@ -490,16 +488,16 @@ ConfirmSelection:
             TheReformattedString = rxDD.Replace(TheReformattedString, shortdd)
         End If
         If stringWithdate.IndexOf("##0d") >= 0 Then
-            TheReformattedString = rx0D.Replace(TheReformattedString, ProductDate)
+            TheReformattedString = rx0D.Replace(TheReformattedString, paddedDay)
         End If
 
         ' Longer tokens are replaced before their prefixes. Running "##mm" first would turn
         ' "##mmmm" into a month number followed by "mm". The same holds for ##yyyy/##yy,
         ' ##uuuu/##uu and ##dddd/##ddd. String.Replace is case-sensitive, so ##mmm and ##MMM are
         ' separate tokens.
-        TheReformattedString = TheReformattedString.Replace("##mmmm", dd)
+        TheReformattedString = TheReformattedString.Replace("##mmmm", MMMM)
         TheReformattedString = TheReformattedString.Replace("##mmm", MMM)
-        TheReformattedString = TheReformattedString.Replace("##MMMM", dd.ToUpper)
+        TheReformattedString = TheReformattedString.Replace("##MMMM", MMMM.ToUpper)
         TheReformattedString = TheReformattedString.Replace("##MMM", MMM.ToUpper)
 
         TheReformattedString = TheReformattedString.Replace("##mm", shortMMM)
