@@ -291,24 +291,22 @@ Public Class dlThread
         Dim inStream As System.IO.MemoryStream
         Dim s As String
         Dim sr As System.IO.StreamReader
-        Dim X As System.IO.FileStream
+        Dim outStream As System.IO.FileStream
 
         Dim myWebRequest As System.Net.WebRequest
         Dim myWebResponse As System.Net.WebResponse
-        Dim s1 As IO.Stream
 
         inStream = New System.IO.MemoryStream
-        X = System.IO.File.Open(_filePath, IO.FileMode.Create, IO.FileAccess.Write)
+        outStream = System.IO.File.Open(_filePath, IO.FileMode.Create, IO.FileAccess.Write)
         Try
             _dlStatus = DLstatus.Connecting
             myWebRequest = System.Net.WebRequest.Create(_url)
             myWebRequest.Method = "GET"
             myWebResponse = myWebRequest.GetResponse()
 
-            s1 = myWebResponse.GetResponseStream
             ' The page is buffered in memory so it can be read twice: once to find its encoding,
             ' then again with that encoding.
-            Call CopyData(s1, inStream)
+            Call CopyData(myWebResponse.GetResponseStream, inStream)
             inStream.Seek(0, System.IO.SeekOrigin.Begin)
             sr = New System.IO.StreamReader(inStream)
             s = sr.ReadToEnd
@@ -319,24 +317,24 @@ Public Class dlThread
             'Use string builder to handle new string
 
             'First change all relative links to absolute links
-            Dim url1 As system.Uri
-            Dim webPage1 As New WebPage(WebPage.wpStatus.LinkExtracted)
-            Dim enc1 As System.Text.Encoding
+            Dim pageUri As system.Uri
+            Dim page As New WebPage(WebPage.wpStatus.LinkExtracted)
+            Dim encoding As System.Text.Encoding
             ' If encoding detection fails, the text from the first read is kept and the output is
             ' written as UTF-8.
             Try
-                enc1 = webPage1.GetPageEncoding(s)
+                encoding = page.GetPageEncoding(s)
 
                 'Rewind the stream and read the page again
-                inStream.Seek(0, 0)
-                Dim s01 As New System.IO.StreamReader(inStream, enc1)
-                s = s01.ReadToEnd
-                s01.Close()
+                inStream.Seek(0, System.IO.SeekOrigin.Begin)
+                Dim encodedReader As New System.IO.StreamReader(inStream, encoding)
+                s = encodedReader.ReadToEnd
+                encodedReader.Close()
             Catch ex As Exception
                 'GetPageEncoding must have failed. Default to UTF8
-                enc1 = System.Text.Encoding.UTF8
+                encoding = System.Text.Encoding.UTF8
             End Try
-            url1 = New system.Uri(_url)
+            pageUri = New system.Uri(_url)
             ' Only double-quoted src values match; single-quoted or unquoted ones stay as they
             ' are.
             Dim sIMG As String = "src\s*=\s*""(?<match>[^""]+)"""
@@ -345,8 +343,8 @@ Public Class dlThread
             Dim oldpos1 As Integer = 0
             Dim newUrl As Uri
             While srcMatch.Success
-                If webpage1.isURL(srcMatch.Groups(1).Value) = False Then
-                    newUrl = New Uri(url1, srcMatch.Groups(1).Value)
+                If page.isURL(srcMatch.Groups(1).Value) = False Then
+                    newUrl = New Uri(pageUri, srcMatch.Groups(1).Value)
                     Console.WriteLine("{0} - {1}, {2} ==> {3}", srcMatch.Groups(1).Index, srcMatch.Groups(1).Length, srcMatch.Groups(1).Value, newurl)
                     ' Matches arrive in increasing position, so oldpos1 never passes the start of
                     ' the next value.
@@ -369,8 +367,8 @@ Public Class dlThread
             Dim refMatch As Match = rRef.Match(s)
             Dim newUrl2 As Uri
             While refMatch.Success
-                If webpage1.isURL(refMatch.Groups(1).Value) = False Then
-                    newUrl2 = New Uri(url1, refMatch.Groups(1).Value)
+                If page.isURL(refMatch.Groups(1).Value) = False Then
+                    newUrl2 = New Uri(pageUri, refMatch.Groups(1).Value)
                     sb.Append(s.Substring(oldpos, refMatch.Groups(1).Index - oldpos) & newUrl2.ToString)
                     oldpos = refMatch.Groups(1).Index + refMatch.Groups(1).Length
                 End If
@@ -381,10 +379,10 @@ Public Class dlThread
 
             ' Writes with the same encoding used to decode the page, so non-ASCII text is not
             ' re-encoded differently.
-            outFile = New System.IO.StreamWriter(X, enc1)
+            outFile = New System.IO.StreamWriter(outStream, encoding)
             outFile.Write(sb.ToString)
             outFile.Flush()
-            X.Close()
+            outStream.Close()
             inStream.Close()
             _dlStatus = DLstatus.Completed
 
@@ -397,7 +395,7 @@ Public Class dlThread
             RaiseEvent dlCompleted(Me, New dlCompletedEventArgs(_threadID, _LVline, _dlType))
 
         Finally
-            If Not X Is Nothing Then X.Close()
+            If Not outStream Is Nothing Then outStream.Close()
             If Not myWebResponse Is Nothing Then myWebResponse.GetResponseStream.Close()
         End Try
 
