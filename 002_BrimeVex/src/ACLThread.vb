@@ -49,7 +49,7 @@ Public Class ACLThread
         ' Status 3 clips the page; a cancelled request ends the task as Failed. Every other code
         ' leaves ACLDone False and raises nothing.
         Me.ACLDone = False
-        If status = 3 Then
+        If status = WebPage.wpStatus.SiteDecoded Then
             Try
                 Dim uriObj As Uri
 
@@ -77,14 +77,14 @@ Public Class ACLThread
                 If Not wp.SrcLinks Is Nothing Then
                     'Get Pictures
                     For i = 0 To wp.SrcLinks.Count - 1
-                        Dim bitmap1 As Bitmap = PictureGetter(wp.SrcLinks.Item(i).ToString)
+                        Dim picture As Bitmap = PictureGetter(wp.SrcLinks.Item(i).ToString)
                         ' A picture is kept only if it meets both minimums; with 100 x 80, a
                         ' 120 x 60 picture is dropped.
-                        If Not bitmap1 Is Nothing AndAlso bitmap1.Width >= Me.ACLsite.MinimumPictureWidth AndAlso bitmap1.Height >= Me.ACLsite.MinimumPictureHeight Then
+                        If Not picture Is Nothing AndAlso picture.Width >= Me.ACLsite.MinimumPictureWidth AndAlso picture.Height >= Me.ACLsite.MinimumPictureHeight Then
 
                             Dim BmpDataObj As New DataObject()
                             Try
-                                BmpDataObj.SetData(DataFormats.Bitmap, bitmap1)
+                                BmpDataObj.SetData(DataFormats.Bitmap, picture)
                                 Clipboard.SetDataObject(BmpDataObj, False)    'copy the bitmap to clipboard
                                 rtfBox.Paste()
                             Catch excpt As Exception
@@ -92,7 +92,7 @@ Public Class ACLThread
 
                         End If
                         ' The box keeps its own copy of a pasted picture.
-                        If Not bitmap1 Is Nothing Then bitmap1.Dispose()
+                        If Not picture Is Nothing Then picture.Dispose()
                     Next i
                 End If
 
@@ -122,50 +122,48 @@ Public Class ACLThread
     ''' Returns Nothing on any download or decode failure.
     ''' </summary>
     Private Function PictureGetter(ByVal url As String, Optional ByVal minW As Integer = 0, Optional ByVal minH As Integer = 0) As Bitmap
-        Dim bitmap1 As Bitmap
-        Dim memorystream1 As MemoryStream
+        Dim picture As Bitmap
+        Dim ms As MemoryStream
 
         Dim MyHttpWebRequest As System.Net.HttpWebRequest
         Dim MyHttpWebResponse As System.Net.WebResponse
 
 
-        Dim webPictcorpus As String = url
-
         Try
-            MyHttpWebRequest = CType(System.Net.HttpWebRequest.Create(webPictcorpus), System.Net.HttpWebRequest)
+            MyHttpWebRequest = CType(System.Net.HttpWebRequest.Create(url), System.Net.HttpWebRequest)
             MyHttpWebRequest.Method = "GET"
             MyHttpWebResponse = MyHttpWebRequest.GetResponse
-            memorystream1 = New MemoryStream()
+            ms = New MemoryStream()
 
-            CopyData(MyHttpWebResponse.GetResponseStream, memorystream1)
-            memorystream1.Position = 0
-            bitmap1 = New Bitmap(memorystream1)         'VB Doc: The stream must stay alive for the lifetimes of the Image and the Bitmap.
+            CopyData(MyHttpWebResponse.GetResponseStream, ms)
+            ms.Position = 0
+            picture = New Bitmap(ms)         'VB Doc: The stream must stay alive for the lifetimes of the Image and the Bitmap.
 
         Catch ex As Exception
             'dont care
         Finally
             ' The stream stays open whenever a bitmap was built from it, because the bitmap
             ' still reads from it.
-            If Not memorystream1 Is Nothing AndAlso bitmap1 Is Nothing Then memorystream1.Close()
+            If Not ms Is Nothing AndAlso picture Is Nothing Then ms.Close()
             If Not MyHttpWebResponse Is Nothing Then MyHttpWebResponse.GetResponseStream.Close()
         End Try
 
-        Return bitmap1
+        Return picture
 
     End Function
 
     Private Sub CopyData(ByVal FromStream As IO.Stream, ByVal ToStream As IO.Stream)
-        Dim buffer1 As Byte() = New Byte(4096) {}
-        Dim num1 As Integer
+        Dim buffer As Byte() = New Byte(4096) {}
+        Dim bytesRead As Integer
         Try
             While True
                 ' Reads at most 4096 bytes per pass; a result of 0 marks the end of the
                 ' stream.
-                num1 = FromStream.Read(buffer1, 0, 4096)
-                If (num1 <= 0) Then
+                bytesRead = FromStream.Read(buffer, 0, 4096)
+                If (bytesRead <= 0) Then
                     Exit While
                 End If
-                ToStream.Write(buffer1, 0, num1)
+                ToStream.Write(buffer, 0, bytesRead)
             End While
 
         Catch ex As Exception
