@@ -166,7 +166,7 @@ Public Class AutoDownloader
     Private Sub PolldlStatus() 'this updates the LV
         Dim lvu As ListViewUpdater
         Dim rowNo As Integer
-        Dim newRowNo As Integer
+        Dim taskNo As Integer
         Dim aTask As Threading.Thread
         Dim numDLing As Integer
 
@@ -177,54 +177,54 @@ Public Class AutoDownloader
         For rowNo = 0 To ListViewDLMonitor.Items.Count - 1
 
             'make sure the active dl objects are Done
-            newRowNo = CType(Me.ListViewDLMonitor.Items(rowNo).SubItems(17).Text, Integer)
+            taskNo = CType(Me.ListViewDLMonitor.Items(rowNo).SubItems(17).Text, Integer)
             ' Column 17 holds the task number that indexes dl. "-1" means no thread has been
             ' started for this row yet, which keeps allDone False.
-            If newRowNo >= 0 Then
+            If taskNo >= 0 Then
                 'retrieve row that this object is working with
                 If CType(ListViewDLMonitor.Items(rowNo).SubItems(18).Text, Integer) >= RetryCount Then
                     ' Rows that used up their restarts are forced Done, so a failing link cannot
                     ' hold the run open.
-                    dl(newRowNo).DlDone = True
+                    dl(taskNo).DlDone = True
                 End If
-                If dl(newRowNo).DlDone = False Then
+                If dl(taskNo).DlDone = False Then
                     allDone = False
                 End If
                 With Me.ListViewDLMonitor.Items(rowNo)
 
                     'expand URLtoExplore
-                    If dl(newRowNo).DlDone = True Then
-                        If dl(newRowNo).NewFiles.Count > 0 Then
-                            Debug.WriteLine("Expanding for " & dl(newRowNo).LinkLabel)
-                            While dl(newRowNo).NewFiles.Count > 0
+                    If dl(taskNo).DlDone = True Then
+                        If dl(taskNo).NewFiles.Count > 0 Then
+                            Debug.WriteLine("Expanding for " & dl(taskNo).LinkLabel)
+                            While dl(taskNo).NewFiles.Count > 0
                                 Dim ffields As New ArrayList
                                 ' Each entry is a list whose item 0 is the AEX index and item 1 is
                                 ' the found URL. This row's URL (column 4) becomes the new row's
                                 ' referer.
-                                ffields = dl(newRowNo).NewFiles.Dequeue
+                                ffields = dl(taskNo).NewFiles.Dequeue
                                 ExpandAEXList(False, CType(ffields(0).ToString, Integer), ffields(1).ToString(), .SubItems(4).Text)
                             End While
                             ' New rows were just added, so this pass must not report completion.
                             allDone = False
-                            Debug.WriteLine("Expanded for " & dl(newRowNo).LinkLabel & " new count = " & ListViewDLMonitor.Items.Count)
+                            Debug.WriteLine("Expanded for " & dl(taskNo).LinkLabel & " new count = " & ListViewDLMonitor.Items.Count)
 
                         End If
 
-                        If dl(newRowNo).DldType = dlThread.DlType.ChaseNext Then
-                            If dl(newRowNo).URLtoChase.Count > 0 Then
+                        If dl(taskNo).DldType = dlThread.DlType.ChaseNext Then
+                            If dl(taskNo).URLtoChase.Count > 0 Then
                                 'dequeue the URL and recreate on the fly as a link
-                                Dim nextURL As String = CType(dl(newRowNo).URLtoChase.Dequeue, String)
+                                Dim nextURL As String = CType(dl(taskNo).URLtoChase.Dequeue, String)
                                 ' Only one chase URL is taken per pass; the rest wait for later
                                 ' ticks.
-                                ExpandAEXList(True, CType(dl(newRowNo).AEXref, Integer), nextURL, .SubItems(4).Text)
+                                ExpandAEXList(True, CType(dl(taskNo).AEXref, Integer), nextURL, .SubItems(4).Text)
                                 allDone = False
                             End If
                         End If
                     End If
 
                     'process status
-                    TotalBytesDLD += dl(newRowNo).BytesDLD
-                    Select Case dl(newRowNo).DLDstatus
+                    TotalBytesDLD += dl(taskNo).BytesDLD
+                    Select Case dl(taskNo).DLDstatus
                         Case dlThread.DLstatus.Completed
                             ' The text check makes each row count once in TotalDownloaded. Without
                             ' it, every tick would add the same completed row again.
@@ -285,32 +285,32 @@ Public Class AutoDownloader
                     End Select
 
                     'results 6 through 9
-                    If .SubItems(6).Text <> CType(dl(newRowNo).FileSize, String) Then
-                        lvu.UpdateRow(rowNo, 6, dl(newRowNo).FileSize)
+                    If .SubItems(6).Text <> CType(dl(taskNo).FileSize, String) Then
+                        lvu.UpdateRow(rowNo, 6, dl(taskNo).FileSize)
                     End If
-                    If .SubItems(7).Text <> CType(dl(newRowNo).BytesDLD, String) Then
-                        lvu.UpdateRow(rowNo, 7, dl(newRowNo).BytesDLD)
+                    If .SubItems(7).Text <> CType(dl(taskNo).BytesDLD, String) Then
+                        lvu.UpdateRow(rowNo, 7, dl(taskNo).BytesDLD)
                     End If
                     Dim tempSpeed As String
                     ' A DownloadSpeed of 12500 shows as "100.00", matching the kbps column header.
-                    tempSpeed = String.Format("{0:f}", dl(newRowNo).DownloadSpeed / 1000 * 8)
+                    tempSpeed = String.Format("{0:f}", dl(taskNo).DownloadSpeed / 1000 * 8)
                     If .SubItems(8).Text <> tempSpeed Then
                         lvu.UpdateRow(rowNo, 8, tempSpeed)
                     End If
                     Dim tempPct As String
                     ' {0:P} turns the ratio into a percentage, e.g. 512 of 2048 bytes shows as
                     ' 25.00 %.
-                    tempPct = String.Format("{0:P}", dl(newRowNo).BytesDLD / dl(newRowNo).FileSize)
+                    tempPct = String.Format("{0:P}", dl(taskNo).BytesDLD / dl(taskNo).FileSize)
                     ' Rows that start as "n/a" (clip and explore rows) never get a percentage;
                     ' only file download rows start at "0".
                     If (.SubItems(9).Text <> "n/a") And (.SubItems(9).Text <> tempPct) Then
                         lvu.UpdateRow(rowNo, 9, tempPct)
                     End If
-                    If .SubItems(15).Text <> CType(dl(newRowNo).PictureWidth, String) Then
-                        lvu.UpdateRow(rowNo, 15, dl(newRowNo).PictureWidth)
+                    If .SubItems(15).Text <> CType(dl(taskNo).PictureWidth, String) Then
+                        lvu.UpdateRow(rowNo, 15, dl(taskNo).PictureWidth)
                     End If
-                    If .SubItems(16).Text <> CType(dl(newRowNo).PictureHeight, String) Then
-                        lvu.UpdateRow(rowNo, 16, dl(newRowNo).PictureHeight)
+                    If .SubItems(16).Text <> CType(dl(taskNo).PictureHeight, String) Then
+                        lvu.UpdateRow(rowNo, 16, dl(taskNo).PictureHeight)
                     End If
                 End With 'listview item
             Else
@@ -662,7 +662,7 @@ Public Class AutoDownloader
             While CurrentTasks.Count < NumThreads And nt.N < maxTasks
                 row = FindNextNewTask()
                 isNew = row >= 0
-                If Not isNew Then row = FIndRetryTask()
+                If Not isNew Then row = FindRetryTask()
                 If row < 0 Then Exit While
                 n = nt.N
                 nt.IncrementN()
@@ -739,7 +739,7 @@ Public Class AutoDownloader
     End Function
 
     'seems to be a hang up here.
-    Private Function FIndRetryTask() As Integer
+    Private Function FindRetryTask() As Integer
         'this looks for any FAILED task in the LV.  It also resize the tasklist array dl
 
         Dim row As Integer
