@@ -358,10 +358,9 @@ Public Class AutoDownloader
         End If
         ' With this format 1234567 shows as "1,234,567", and zero shows as an empty panel.
         If StatusBarPanelTotalBytes.Text <> String.Format("{0:##,###}", TotalBytesDLD) Then StatusBarPanelTotalBytes.Text = String.Format("{0:##,###}", TotalBytesDLD)
-        Dim theTimeNow As Date = Date.Now
         Dim ts As TimeSpan
 
-        ts = theTimeNow.Subtract(InitialTime)
+        ts = Date.Now.Subtract(InitialTime)
         Dim KBPSd As Double
         ' Average since Start: 1,000,000 bytes after 10 seconds gives 800.00 kbps.
         KBPSd = (CType(TotalBytesDLD, Double) / ts.TotalSeconds / 1000) * 8
@@ -459,7 +458,7 @@ Public Class AutoDownloader
                 .Items(i).SubItems.Add("0")
                 .Items(i).SubItems.Add("-1")
                 .Items(i).SubItems.Add("0")
-                .Items(i).ImageIndex = 0
+                .Items(i).ImageIndex = ImageIndex.Waiting
 
                 LVNextFill += 1
             Next
@@ -514,7 +513,7 @@ Public Class AutoDownloader
                     .Items(row).SubItems.Add("n/a")
                     .Items(row).SubItems.Add("-1")
                     .Items(row).SubItems.Add("0")
-                    .Items(row).ImageIndex = 0
+                    .Items(row).ImageIndex = ImageIndex.Waiting
 
                 Catch e As Exception
                     MsgBox(e.Message & "Error in filling AEX")
@@ -637,7 +636,7 @@ Public Class AutoDownloader
                     .Items(LVrow).SubItems.Add("0")
                     .Items(LVrow).SubItems.Add("-1")
                     .Items(LVrow).SubItems.Add("0")
-                    .Items(LVrow).ImageIndex = 0
+                    .Items(LVrow).ImageIndex = ImageIndex.Waiting
                 Catch ex As Exception
                     MsgBox("Error in filling ADL")
                 End Try
@@ -758,9 +757,8 @@ Public Class AutoDownloader
                     ' The count is raised before the restart. With RetryCount 3, a row gets at
                     ' most three restarts after its first failure.
                     lvu.UpdateRow(row, 18, CType(CType(ListViewDLMonitor.Items(row).SubItems(18).Text, Integer) + 1, String))
-                    Dim dlSize As Integer = dl.Length
                     ' Each retry gets a fresh slot at the end of dl.
-                    ReDim Preserve dl(dlSize)
+                    ReDim Preserve dl(dl.Length)
                     'tn() Can just resized not used.
                     Return row
                 End If
