@@ -70,7 +70,7 @@ Public Class SiteProperty
     Public Enum StartupPage
         WebPage = 0
         LinkExplore = 1
-        MyFavories = 2
+        MyFavorites = 2
     End Enum
 
 
@@ -380,7 +380,7 @@ Public Class SiteProperty
         Me.Hide()
     End Sub
 
-    Private Sub ButtonSetFoler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetFolder.Click
+    Private Sub ButtonSetFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetFolder.Click
         With Me.FolderBrowserDialog1
             If .ShowDialog = DialogResult.OK Then
                 TextBoxTopFolder.Text = .SelectedPath
@@ -418,7 +418,7 @@ Public Class SiteProperty
     End Sub
 
     Private Sub ComboBoxSampleFor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxSampleFor.SelectedIndexChanged
-        Dim exp1, exp2 As Exception
+        Dim exClip, exDownload As Exception
 
         Select Case ComboBoxSampleFor.Text
             Case "For Clipped Files"
@@ -430,7 +430,7 @@ Public Class SiteProperty
                     ' HomePath must end with a path separator, because "images" and a separator are appended
                     ' directly.
                     Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ACLSample & ".jpg")
-                Catch exp1
+                Catch exClip
                     Me.PictureBoxSample.Image = Nothing
                     Debug.WriteLine("SampleImage not found = " & ACLSample)
                 End Try
@@ -439,7 +439,7 @@ Public Class SiteProperty
                 ADLSampleQue.Enqueue(ADLSample)
                 Try
                     Me.PictureBoxSample.Image = Image.FromFile(mainForm.HomePath & "images" & System.IO.Path.DirectorySeparatorChar & ADLSample & ".jpg")
-                Catch exp2
+                Catch exDownload
                     Me.PictureBoxSample.Image = Nothing
                     Debug.WriteLine("SampleImage not found = " & ADLSample)
                 End Try
