@@ -53,7 +53,7 @@ Partial Public Class LinkExplorer
     Friend WithEvents ButtonCheckAll As System.Windows.Forms.Button
     Friend WithEvents ListViewACL As System.Windows.Forms.ListView
     Friend WithEvents MenuItemViewImage As System.Windows.Forms.MenuItem
-    Friend WithEvents Catewgory2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Category2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents SiteID2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents Category3 As System.Windows.Forms.ColumnHeader
     Friend WithEvents SiteID3 As System.Windows.Forms.ColumnHeader
@@ -112,7 +112,7 @@ Partial Public Class LinkExplorer
         Me.ListViewDL = New System.Windows.Forms.ListView
         Me.LinkLabel2 = New System.Windows.Forms.ColumnHeader
         Me.URL2 = New System.Windows.Forms.ColumnHeader
-        Me.Catewgory2 = New System.Windows.Forms.ColumnHeader
+        Me.Category2 = New System.Windows.Forms.ColumnHeader
         Me.SiteID2 = New System.Windows.Forms.ColumnHeader
         Me.FullPath2 = New System.Windows.Forms.ColumnHeader
         Me.WebPageTitle2 = New System.Windows.Forms.ColumnHeader
@@ -329,7 +329,7 @@ Partial Public Class LinkExplorer
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.ListViewDL.CheckBoxes = True
-        Me.ListViewDL.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.LinkLabel2, Me.URL2, Me.Catewgory2, Me.SiteID2, Me.FullPath2, Me.WebPageTitle2})
+        Me.ListViewDL.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.LinkLabel2, Me.URL2, Me.Category2, Me.SiteID2, Me.FullPath2, Me.WebPageTitle2})
         Me.ListViewDL.ContextMenu = Me.ContextMenu3
         Me.ListViewDL.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.ListViewDL.LabelEdit = True
@@ -348,9 +348,9 @@ Partial Public Class LinkExplorer
         '
         Me.URL2.Text = "URL"
         '
-        'Catewgory2
+        'Category2
         '
-        Me.Catewgory2.Text = "Category"
+        Me.Category2.Text = "Category"
         '
         'SiteID2
         '
