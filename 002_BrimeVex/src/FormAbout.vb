@@ -52,7 +52,7 @@ Public Class FormAbout
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         ' Hide keeps this instance alive, and Load runs only on the first show, so later changes
         ' to Expired or Licensee are not redrawn.
         Me.DialogResult = DialogResult.OK
