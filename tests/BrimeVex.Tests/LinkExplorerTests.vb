@@ -48,7 +48,7 @@ Public Class LinkExplorerTests
                 Dim body As Byte() = Nothing
                 Dim name As String = c.Request.Url.AbsolutePath.TrimStart("/"c)
                 If Busy.Remove(name) Then
-                    c.Response.StatusCode = 503
+                    c.Response.StatusCode = Net.HttpStatusCode.ServiceUnavailable
                 ElseIf Files.TryGetValue(name, body) Then
                     If Once.Remove(name) Then Files.Remove(name)
                     c.Response.ContentLength64 = body.Length
@@ -59,7 +59,7 @@ Public Class LinkExplorerTests
                     End If
                     c.Response.OutputStream.Write(body, 0, body.Length)
                 Else
-                    c.Response.StatusCode = 404
+                    c.Response.StatusCode = Net.HttpStatusCode.NotFound
                 End If
                 c.Response.Close()
             End While
