@@ -30,8 +30,8 @@ Partial Public Class Form1
         Me.Label7 = New System.Windows.Forms.Label
         Me.CurrentURL = New System.Windows.Forms.Label
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
-        Me.FileNemu = New System.Windows.Forms.MenuItem
-        Me.FileNemuAddSite = New System.Windows.Forms.MenuItem
+        Me.FileMenu = New System.Windows.Forms.MenuItem
+        Me.FileMenuAddSite = New System.Windows.Forms.MenuItem
         Me.FileMenuOrganize = New System.Windows.Forms.MenuItem
         Me.FileMenuSaveSites = New System.Windows.Forms.MenuItem
         Me.FileMenuExit = New System.Windows.Forms.MenuItem
@@ -373,18 +373,18 @@ Partial Public Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FileNemu, Me.ViewMenu, Me.ClipMenu, Me.MenuItem1})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FileMenu, Me.ViewMenu, Me.ClipMenu, Me.MenuItem1})
         '
-        'FileNemu
+        'FileMenu
         '
-        Me.FileNemu.Index = 0
-        Me.FileNemu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FileNemuAddSite, Me.FileMenuOrganize, Me.FileMenuSaveSites, Me.FileMenuExit})
-        Me.FileNemu.Text = "File"
+        Me.FileMenu.Index = 0
+        Me.FileMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FileMenuAddSite, Me.FileMenuOrganize, Me.FileMenuSaveSites, Me.FileMenuExit})
+        Me.FileMenu.Text = "File"
         '
-        'FileNemuAddSite
+        'FileMenuAddSite
         '
-        Me.FileNemuAddSite.Index = 0
-        Me.FileNemuAddSite.Text = "Add Site"
+        Me.FileMenuAddSite.Index = 0
+        Me.FileMenuAddSite.Text = "Add Site"
         '
         'FileMenuOrganize
         '

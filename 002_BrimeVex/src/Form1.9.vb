@@ -534,7 +534,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click, FileNemuAddSite.Click
+    Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click, FileMenuAddSite.Click
         ' The page shown becomes a site of the category last opened in the tree, or of TheRoot.
         sh.AddSite(OpenedCat, ValidateNewSite())
     End Sub

@@ -33,9 +33,9 @@ Partial Public Class Form1
     Friend WithEvents BtnFindNext As System.Windows.Forms.Button
     Friend WithEvents ButtonGoForward As System.Windows.Forms.Button
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents FileNemu As System.Windows.Forms.MenuItem
+    Friend WithEvents FileMenu As System.Windows.Forms.MenuItem
     Friend WithEvents ButtonGoBack As System.Windows.Forms.Button
-    Friend WithEvents FileNemuAddSite As System.Windows.Forms.MenuItem
+    Friend WithEvents FileMenuAddSite As System.Windows.Forms.MenuItem
     Friend WithEvents FileMenuOrganize As System.Windows.Forms.MenuItem
     Friend WithEvents ButtonBar As System.Windows.Forms.Button
     Friend WithEvents FileMenuExit As System.Windows.Forms.MenuItem

@@ -138,7 +138,7 @@ Public Class MainWindowTests
         f.RedrawTree()
         f.sh("TheRoot\DefaultSite").URL = a
 
-        f.FileNemuAddSite.PerformClick()
+        f.FileMenuAddSite.PerformClick()
         Dim inRoot As Site = f.sh("TheRoot\Page A")
         Assert.Equal(a, inRoot.URL)
         Assert.Equal("TheRoot", inRoot.Parent)
