@@ -148,7 +148,7 @@ Partial Public Class Form1
         Me.TextBoxLLB = New System.Windows.Forms.TextBox
         Me.ClippingFileTypes = New System.Windows.Forms.GroupBox
         Me.CheckBoxHTML = New System.Windows.Forms.CheckBox
-        Me.ButtonFfileTypeCancelled = New System.Windows.Forms.Button
+        Me.ButtonFileTypeCancelled = New System.Windows.Forms.Button
         Me.ButtonFileTypeSelectionDone = New System.Windows.Forms.Button
         Me.CheckBoxText = New System.Windows.Forms.CheckBox
         Me.CheckBoxPictures = New System.Windows.Forms.CheckBox
@@ -1424,7 +1424,7 @@ Partial Public Class Form1
         '
         Me.ClippingFileTypes.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ClippingFileTypes.Controls.Add(Me.CheckBoxHTML)
-        Me.ClippingFileTypes.Controls.Add(Me.ButtonFfileTypeCancelled)
+        Me.ClippingFileTypes.Controls.Add(Me.ButtonFileTypeCancelled)
         Me.ClippingFileTypes.Controls.Add(Me.ButtonFileTypeSelectionDone)
         Me.ClippingFileTypes.Controls.Add(Me.CheckBoxText)
         Me.ClippingFileTypes.Controls.Add(Me.CheckBoxPictures)
@@ -1448,16 +1448,16 @@ Partial Public Class Form1
         Me.CheckBoxHTML.Text = "HTML"
         Me.ToolTip1.SetToolTip(Me.CheckBoxHTML, "Save clipped article as HTML file")
         '
-        'ButtonFfileTypeCancelled
+        'ButtonFileTypeCancelled
         '
-        Me.ButtonFfileTypeCancelled.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ButtonFfileTypeCancelled.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.ButtonFfileTypeCancelled.ForeColor = System.Drawing.Color.Black
-        Me.ButtonFfileTypeCancelled.Location = New System.Drawing.Point(32, 166)
-        Me.ButtonFfileTypeCancelled.Name = "ButtonFfileTypeCancelled"
-        Me.ButtonFfileTypeCancelled.Size = New System.Drawing.Size(64, 23)
-        Me.ButtonFfileTypeCancelled.TabIndex = 10
-        Me.ButtonFfileTypeCancelled.Text = "Cancel"
+        Me.ButtonFileTypeCancelled.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ButtonFileTypeCancelled.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ButtonFileTypeCancelled.ForeColor = System.Drawing.Color.Black
+        Me.ButtonFileTypeCancelled.Location = New System.Drawing.Point(32, 166)
+        Me.ButtonFileTypeCancelled.Name = "ButtonFileTypeCancelled"
+        Me.ButtonFileTypeCancelled.Size = New System.Drawing.Size(64, 23)
+        Me.ButtonFileTypeCancelled.TabIndex = 10
+        Me.ButtonFileTypeCancelled.Text = "Cancel"
         '
         'ButtonFileTypeSelectionDone
         '

@@ -315,7 +315,7 @@ Partial Public Class Form1
         PageController(wp.URL, req)
     End Sub
 
-    Private Sub ButtonFfileTypeCancelled_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFfileTypeCancelled.Click
+    Private Sub ButtonFileTypeCancelled_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFileTypeCancelled.Click
         ClippingFileTypes.Hide()
         PanelPicSelection.Hide()
 

@@ -128,7 +128,7 @@ Partial Public Class Form1
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents Label28 As System.Windows.Forms.Label
     Friend WithEvents TextBoxEndFindNext As System.Windows.Forms.TextBox
-    Friend WithEvents ButtonFfileTypeCancelled As System.Windows.Forms.Button
+    Friend WithEvents ButtonFileTypeCancelled As System.Windows.Forms.Button
     Friend WithEvents Label29 As System.Windows.Forms.Label
     Friend WithEvents TextBoxEndString As System.Windows.Forms.TextBox
     ''' <summary>
