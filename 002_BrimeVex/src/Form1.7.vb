@@ -346,7 +346,7 @@ Partial Public Class Form1
             AddHandler .ButtonDeleteToTop.Click, AddressOf ButtonDeleteToTop_Click
             AddHandler .ButtonDeleteToEnd.Click, AddressOf ButtonDeleteToEnd_Click
             AddHandler .ButtonUndoDelete.Click, AddressOf ButtonUndoDelete_Click
-            AddHandler .ButtonCcopyPicture.Click, AddressOf ButtonCcopyPicture_Click
+            AddHandler .ButtonCopyPicture.Click, AddressOf ButtonCopyPicture_Click
             AddHandler .ButtonPastePicture.Click, AddressOf ButtonPastePicture_Click
             AddHandler .ButtonCopyLinks.Click, AddressOf ButtonCopyLinks_Click
             AddHandler .ButtonPasteLinks.Click, AddressOf ButtonPasteLinks_Click

@@ -723,7 +723,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ButtonCcopyPicture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonCopyPicture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim d As New DataObject()
         d.SetData(DataFormats.Bitmap, Clipper.PictureBox1.Image)
         ' True keeps the picture on the clipboard after the application exits.

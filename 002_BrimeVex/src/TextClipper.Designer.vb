@@ -47,7 +47,7 @@ Partial Class TextClipper
     Friend WithEvents ButtonPasteLinks As System.Windows.Forms.Button
     Friend WithEvents ButtonCopyLinks As System.Windows.Forms.Button
     Friend WithEvents ButtonPastePicture As System.Windows.Forms.Button
-    Friend WithEvents ButtonCcopyPicture As System.Windows.Forms.Button
+    Friend WithEvents ButtonCopyPicture As System.Windows.Forms.Button
     Friend WithEvents ButtonDeleteToTop As System.Windows.Forms.Button
     Friend WithEvents ButtonDeleteToEnd As System.Windows.Forms.Button
     Protected Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
@@ -79,7 +79,7 @@ Partial Class TextClipper
         Me.ButtonPasteLinks = New System.Windows.Forms.Button
         Me.ButtonCopyLinks = New System.Windows.Forms.Button
         Me.ButtonPastePicture = New System.Windows.Forms.Button
-        Me.ButtonCcopyPicture = New System.Windows.Forms.Button
+        Me.ButtonCopyPicture = New System.Windows.Forms.Button
         Me.ButtonDeleteToTop = New System.Windows.Forms.Button
         Me.ButtonDeleteToEnd = New System.Windows.Forms.Button
         Me.ButtonTextBold = New System.Windows.Forms.Button
@@ -282,7 +282,7 @@ Partial Class TextClipper
         Me.PanelTextFormat.Controls.Add(Me.ButtonPasteLinks)
         Me.PanelTextFormat.Controls.Add(Me.ButtonCopyLinks)
         Me.PanelTextFormat.Controls.Add(Me.ButtonPastePicture)
-        Me.PanelTextFormat.Controls.Add(Me.ButtonCcopyPicture)
+        Me.PanelTextFormat.Controls.Add(Me.ButtonCopyPicture)
         Me.PanelTextFormat.Controls.Add(Me.ButtonDeleteToTop)
         Me.PanelTextFormat.Controls.Add(Me.ButtonDeleteToEnd)
         Me.PanelTextFormat.Controls.Add(Me.ButtonTextBold)
@@ -337,15 +337,15 @@ Partial Class TextClipper
         Me.ButtonPastePicture.TabIndex = 28
         Me.ButtonPastePicture.Text = "Paste picture"
         '
-        'ButtonCcopyPicture
+        'ButtonCopyPicture
         '
-        Me.ButtonCcopyPicture.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.ButtonCcopyPicture.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.ButtonCcopyPicture.Location = New System.Drawing.Point(8, 168)
-        Me.ButtonCcopyPicture.Name = "ButtonCcopyPicture"
-        Me.ButtonCcopyPicture.Size = New System.Drawing.Size(144, 23)
-        Me.ButtonCcopyPicture.TabIndex = 27
-        Me.ButtonCcopyPicture.Text = "Copy picture"
+        Me.ButtonCopyPicture.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.ButtonCopyPicture.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ButtonCopyPicture.Location = New System.Drawing.Point(8, 168)
+        Me.ButtonCopyPicture.Name = "ButtonCopyPicture"
+        Me.ButtonCopyPicture.Size = New System.Drawing.Size(144, 23)
+        Me.ButtonCopyPicture.TabIndex = 27
+        Me.ButtonCopyPicture.Text = "Copy picture"
         '
         'ButtonDeleteToTop
         '
