@@ -185,8 +185,8 @@ Partial Public Class Form1
                 Me.MacroSelectionStartFindNext = aMacro.SelectionStartFindNext
                 Me.MacroSelectionStartAtagMoves = aMacro.SelectionStartMoves
                 Me.MacroSelectionEndString = aMacro.SelectionEndSearchString
-                Me.MacorSelectionEndFindNext = aMacro.SelectionEndFindNext
-                Me.MacorSelectionEndSAtagMoves = aMacro.SelectionEndMoves
+                Me.MacroSelectionEndFindNext = aMacro.SelectionEndFindNext
+                Me.MacroSelectionEndSAtagMoves = aMacro.SelectionEndMoves
                 Me.MacroActionDownloadAll = aMacro.MacroActionDownloadAll
                 Me.MacroActionAutoClip = aMacro.MacroActionAutoClip
                 Me.MacroClipAsRTF = aMacro.MacroClipAsRTF
@@ -270,20 +270,20 @@ Partial Public Class Form1
 
         Me.MacroSelectionString = DateGenerator(Me.MacroSelectionEndString)
         ButtonSearchInsource_Click(Nothing, Nothing)
-        For Y = 0 To Me.MacorSelectionEndFindNext - 1
+        For Y = 0 To Me.MacroSelectionEndFindNext - 1
             ButtonFindNextInSource_Click(Nothing, Nothing)
         Next
 
 ConfirmSelection:
 
         ' With zero end moves no end mark is set here.
-        If Me.MacorSelectionEndSAtagMoves > 0 Then
-            For Z = 0 To Me.MacorSelectionEndSAtagMoves - 1
+        If Me.MacroSelectionEndSAtagMoves > 0 Then
+            For Z = 0 To Me.MacroSelectionEndSAtagMoves - 1
                 ButtonNextAS_Click(Nothing, Nothing)
                 ButtonMarkAsSelectLinkTo_Click(Nothing, Nothing)
             Next
-        ElseIf Me.MacorSelectionEndSAtagMoves < 0 Then
-            For Y = 0 To Me.MacorSelectionEndSAtagMoves * -1 - 1
+        ElseIf Me.MacroSelectionEndSAtagMoves < 0 Then
+            For Y = 0 To Me.MacroSelectionEndSAtagMoves * -1 - 1
                 ButtonPrevAS_Click(Nothing, Nothing)
                 ButtonMarkAsSelectLinkTo_Click(Nothing, Nothing)
             Next

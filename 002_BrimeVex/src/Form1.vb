@@ -347,8 +347,8 @@ Partial Public Class Form1
     Private MacroSelectionStartAtagMoves As Integer
 
     Private MacroSelectionEndString As String
-    Private MacorSelectionEndFindNext As Integer
-    Private MacorSelectionEndSAtagMoves As Integer
+    Private MacroSelectionEndFindNext As Integer
+    Private MacroSelectionEndSAtagMoves As Integer
 
     Private MacroActionDownloadAll As Boolean
     Private MacroActionAutoClip As Boolean
