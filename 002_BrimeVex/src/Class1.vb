@@ -16,7 +16,7 @@ Public Class Thread1Status
         End SyncLock
     End Sub
 
-    Public Sub SetThreadStartOff()
+    Public Sub SetThreadStartedOff()
         SyncLock Me
             _thread1Started = False
         End SyncLock

@@ -308,7 +308,7 @@ Partial Public Class Form1
         ' When the picture arrives while ts.ThreadStarted is still set, the flag is cleared and thread1 is
         ' aborted if it is still alive.
         If ts.ThreadStarted = True Then
-            ts.SetThreadStartOff()
+            ts.SetThreadStartedOff()
             If thread1.IsAlive = True Then
                 Try
                     thread1.Abort()
@@ -329,7 +329,7 @@ Partial Public Class Form1
         ' While ts.ThreadStarted is set, this click only stops thread1 and does not move to the next picture.
         If ts.ThreadStarted = True Then
             Try
-                ts.SetThreadStartOff()
+                ts.SetThreadStartedOff()
                 thread1.Abort()
             Catch ex As Exception
 
@@ -351,7 +351,7 @@ Partial Public Class Form1
 
         If ts.ThreadStarted = True Then
             Try
-                ts.SetThreadStartOff()
+                ts.SetThreadStartedOff()
                 thread1.Abort()
             Catch ex As Exception
 
