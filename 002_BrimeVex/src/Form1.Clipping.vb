@@ -172,8 +172,6 @@ Partial Public Class Form1
                     WebPageTitle = Doc.Title
                     wp.Initialize()
                     wp.URL = url
-                    url = url
-                    wp.PresetEncoding = cp.Encoding
                     wp.PresetEncoding = cp.Encoding
                     wp.PageHTML = Doc.documentElement.outerHTML
                     wp.BodyHTML = Doc.body.outerHTML
@@ -198,7 +196,6 @@ Partial Public Class Form1
                     WebPageTitle = Doc.Title
                     wp.Initialize()
                     wp.URL = url
-                    wp.PresetEncoding = cp.Encoding
                     wp.PresetEncoding = cp.Encoding
                     wp.PageHTML = Doc.documentElement.outerHTML
                     wp.BodyHTML = Doc.body.outerHTML
