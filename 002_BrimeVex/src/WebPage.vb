@@ -528,21 +528,21 @@ Public Class WebPage
         removeCRLF = New Regex("\n") : _bodyHTML = removeCRLF.Replace(_bodyHTML, "")        'Line feed
 
         '2. Substitute variables for specific html tags to return readable text.
-        Dim myRegexLinfFeed As Regex  'LinFeed emabled text
+        Dim myRegexLineFeed As Regex  'LinFeed emabled text
         'Add CR and LF
-        myRegexLinfFeed = New Regex("<p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "<p")
-        myRegexLinfFeed = New Regex("</p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "</p")
-        myRegexLinfFeed = New Regex("<BR>", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed)
+        myRegexLineFeed = New Regex("<p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "<p")
+        myRegexLineFeed = New Regex("</p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "</p")
+        myRegexLineFeed = New Regex("<BR>", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed)
         ' Every heading level is rewritten as H1; the tags are stripped later, so only the
         ' inserted line break matters.
-        myRegexLinfFeed = New Regex("<H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "<H1")
-        myRegexLinfFeed = New Regex("</H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "</H1")
+        myRegexLineFeed = New Regex("<H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "<H1")
+        myRegexLineFeed = New Regex("</H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "</H1")
 
         '3. Insert carriage returns (Line feeds) at the start of the body tag </TR ...
-        myRegexLinfFeed = New Regex("</TR", RegexOptions.IgnoreCase)
-        _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "</TR")
-        myRegexLinfFeed = New Regex("<TD", RegexOptions.IgnoreCase)
-        _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, tabspace + "<TD")
+        myRegexLineFeed = New Regex("</TR", RegexOptions.IgnoreCase)
+        _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "</TR")
+        myRegexLineFeed = New Regex("<TD", RegexOptions.IgnoreCase)
+        _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, tabspace + "<TD")
 
         'Clean up the html text.
         ' Tags are removed before symbols are converted, so a decoded "<" in the text is kept.
