@@ -614,7 +614,7 @@ Public Class WebPage
         Dim MyMatch As Match = MyRegEx.Match(_bodyHTML)
         While MyMatch.Success
             tmpURL = MyMatch.Groups(1).Value           'Store a link in a variable
-            tmpStr = GetFileExtention(tmpURL)          'returns only the extension
+            tmpStr = GetFileExtension(tmpURL)          'returns only the extension
             If isURL(tmpURL) Then                         'Valid a fully qulified Url
                 _SRC_Links.Add(tmpURL)
             Else
@@ -633,7 +633,7 @@ Public Class WebPage
     End Sub
 
     'This subroutine obtains the file name extension of a path.
-    Public Function GetFileExtention(ByVal path As String) As String
+    Public Function GetFileExtension(ByVal path As String) As String
         ' The result keeps the dot and everything after the last one: "img/logo.png" gives ".png",
         ' "page.php?a=1" gives ".php?a=1", and no dot gives Nothing.
         Dim pointer As Integer = path.LastIndexOf(".")
