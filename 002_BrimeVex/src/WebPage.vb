@@ -498,8 +498,8 @@ Public Class WebPage
                         ' In VB an empty string equals Nothing, so this covers links whose text is
                         ' empty after stripping, such as image-only links.
                         If tempHTML = Nothing Then   'Use the image source when the link has no text.
-                            Dim mtchJS As Match = MyRegEx_src.Match(strChosenLink)
-                            If mtchJS.Success Then tempHTML = mtchJS.Groups(1).Value
+                            Dim mtchImgSrc As Match = MyRegEx_src.Match(strChosenLink)
+                            If mtchImgSrc.Success Then tempHTML = mtchImgSrc.Groups(1).Value
                         End If
                         _linkText.Add(ConvertSymbols(tempHTML))      'Add link text to the ArrayList
                     End If       'Pos <> 0 and not JS
