@@ -279,8 +279,8 @@ Public Class WebPage
     End Function 'GetPageFromFile
 
     'Method intended to extract the encoding form html documents.
-    Public Function GetPageEncoding(ByVal _pageHTML As String) As Encoding
-        If _pageHTML = Nothing Then Return Nothing
+    Public Function GetPageEncoding(ByVal html As String) As Encoding
+        If html = Nothing Then Return Nothing
 
         Dim encoder As Encoding
         ' The value runs from "=", or from a quote right after it, to the next quote, so
@@ -288,7 +288,7 @@ Public Class WebPage
         ' only the first match is used.
         Dim pattern As String = "CHARSET\s*=\s*[""']?([^""']+)[""']"
         Dim MyRegEx As New Regex(pattern, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
-        Dim Matchdoc As Match = MyRegEx.Match(_pageHTML)
+        Dim Matchdoc As Match = MyRegEx.Match(html)
         If Matchdoc.Success Then
             Try
                 ' Names the platform does not know make GetEncoding throw; Nothing is then
