@@ -150,11 +150,10 @@ Public Class WebPage
         End If
 
         Try
-            Dim fs As Stream = bs
             ' The stream is decoded with encode_preset, so PresetEncoding or an earlier GetPage
             ' must have set it; no charset detection is done on this path, and errors go to a
             ' message box instead of the caller.
-            Dim SR As New StreamReader(fs, encode_preset)
+            Dim SR As New StreamReader(bs, encode_preset)
             _pageHTML = SR.ReadToEnd()
             PageDecoded = True
             _PageTitle = GetTitle()
@@ -337,15 +336,13 @@ Public Class WebPage
     Private Function GetTitle() As String
         If _pageHTML = Nothing Then Return Nothing 'Do nothing
 
-        Dim tempHTML As String                      'temp. referencing html text
         Dim Matchdoc As Match, MyRegEx As Regex
         ' Without Singleline, "." stops at line breaks, so a title split over lines is not found;
         ' on one line the greedy ".+" runs to the last "</title>".
         MyRegEx = New Regex("<title>(.+)</title>", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Matchdoc = MyRegEx.Match(_pageHTML)
         If Matchdoc.Success Then
-            tempHTML = Matchdoc.Groups(1).Value
-            Return tempHTML
+            Return Matchdoc.Groups(1).Value
         Else
             Return Nothing
         End If
