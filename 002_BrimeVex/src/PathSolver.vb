@@ -157,8 +157,7 @@ Public Class PathSolver
     ''' </summary>
     Public ReadOnly Property FileDir(ByVal autoAction As Auto_Action, ByVal st As Site) As String
         Get
-            Dim dir As String = PathBuilder(autoAction, st, llb, kwd)
-            Return dir
+            Return PathBuilder(autoAction, st, llb, kwd)
         End Get
     End Property
 
