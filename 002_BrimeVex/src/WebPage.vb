@@ -150,11 +150,10 @@ Public Class WebPage
         End If
 
         Try
-            Dim fs As Stream = bs
             ' The stream is decoded with encode_preset, so PresetEncoding or an earlier GetPage
             ' must have set it; no charset detection is done on this path, and errors go to a
             ' message box instead of the caller.
-            Dim SR As New StreamReader(fs, encode_preset)
+            Dim SR As New StreamReader(bs, encode_preset)
             _pageHTML = SR.ReadToEnd()
             PageDecoded = True
             _PageTitle = GetTitle()
@@ -279,8 +278,8 @@ Public Class WebPage
     End Function 'GetPageFromFile
 
     'Method intended to extract the encoding form html documents.
-    Public Function GetPageEncoding(ByVal _pageHTML As String) As Encoding
-        If _pageHTML = Nothing Then Return Nothing
+    Public Function GetPageEncoding(ByVal html As String) As Encoding
+        If html = Nothing Then Return Nothing
 
         Dim encoder As Encoding
         ' The value runs from "=", or from a quote right after it, to the next quote, so
@@ -288,7 +287,7 @@ Public Class WebPage
         ' only the first match is used.
         Dim pattern As String = "CHARSET\s*=\s*[""']?([^""']+)[""']"
         Dim MyRegEx As New Regex(pattern, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
-        Dim Matchdoc As Match = MyRegEx.Match(_pageHTML)
+        Dim Matchdoc As Match = MyRegEx.Match(html)
         If Matchdoc.Success Then
             Try
                 ' Names the platform does not know make GetEncoding throw; Nothing is then
@@ -337,15 +336,13 @@ Public Class WebPage
     Private Function GetTitle() As String
         If _pageHTML = Nothing Then Return Nothing 'Do nothing
 
-        Dim tempHTML As String                      'temp. referencing html text
         Dim Matchdoc As Match, MyRegEx As Regex
         ' Without Singleline, "." stops at line breaks, so a title split over lines is not found;
         ' on one line the greedy ".+" runs to the last "</title>".
         MyRegEx = New Regex("<title>(.+)</title>", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
         Matchdoc = MyRegEx.Match(_pageHTML)
         If Matchdoc.Success Then
-            tempHTML = Matchdoc.Groups(1).Value
-            Return tempHTML
+            Return Matchdoc.Groups(1).Value
         Else
             Return Nothing
         End If
@@ -498,8 +495,8 @@ Public Class WebPage
                         ' In VB an empty string equals Nothing, so this covers links whose text is
                         ' empty after stripping, such as image-only links.
                         If tempHTML = Nothing Then   'Use the image source when the link has no text.
-                            Dim mtchJS As Match = MyRegEx_src.Match(strChosenLink)
-                            If mtchJS.Success Then tempHTML = mtchJS.Groups(1).Value
+                            Dim mtchImgSrc As Match = MyRegEx_src.Match(strChosenLink)
+                            If mtchImgSrc.Success Then tempHTML = mtchImgSrc.Groups(1).Value
                         End If
                         _linkText.Add(ConvertSymbols(tempHTML))      'Add link text to the ArrayList
                     End If       'Pos <> 0 and not JS
@@ -528,21 +525,21 @@ Public Class WebPage
         removeCRLF = New Regex("\n") : _bodyHTML = removeCRLF.Replace(_bodyHTML, "")        'Line feed
 
         '2. Substitute variables for specific html tags to return readable text.
-        Dim myRegexLinfFeed As Regex  'LinFeed emabled text
+        Dim myRegexLineFeed As Regex  'LinFeed emabled text
         'Add CR and LF
-        myRegexLinfFeed = New Regex("<p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "<p")
-        myRegexLinfFeed = New Regex("</p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "</p")
-        myRegexLinfFeed = New Regex("<BR>", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed)
+        myRegexLineFeed = New Regex("<p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "<p")
+        myRegexLineFeed = New Regex("</p", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "</p")
+        myRegexLineFeed = New Regex("<BR>", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed)
         ' Every heading level is rewritten as H1; the tags are stripped later, so only the
         ' inserted line break matters.
-        myRegexLinfFeed = New Regex("<H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "<H1")
-        myRegexLinfFeed = New Regex("</H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "</H1")
+        myRegexLineFeed = New Regex("<H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "<H1")
+        myRegexLineFeed = New Regex("</H\d", RegexOptions.IgnoreCase) : _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "</H1")
 
         '3. Insert carriage returns (Line feeds) at the start of the body tag </TR ...
-        myRegexLinfFeed = New Regex("</TR", RegexOptions.IgnoreCase)
-        _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, line_feed + "</TR")
-        myRegexLinfFeed = New Regex("<TD", RegexOptions.IgnoreCase)
-        _bodyHTML = myRegexLinfFeed.Replace(_bodyHTML, tabspace + "<TD")
+        myRegexLineFeed = New Regex("</TR", RegexOptions.IgnoreCase)
+        _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, line_feed + "</TR")
+        myRegexLineFeed = New Regex("<TD", RegexOptions.IgnoreCase)
+        _bodyHTML = myRegexLineFeed.Replace(_bodyHTML, tabspace + "<TD")
 
         'Clean up the html text.
         ' Tags are removed before symbols are converted, so a decoded "<" in the text is kept.
@@ -614,7 +611,7 @@ Public Class WebPage
         Dim MyMatch As Match = MyRegEx.Match(_bodyHTML)
         While MyMatch.Success
             tmpURL = MyMatch.Groups(1).Value           'Store a link in a variable
-            tmpStr = GetFileExtention(tmpURL)          'returns only the extension
+            tmpStr = GetFileExtension(tmpURL)          'returns only the extension
             If isURL(tmpURL) Then                         'Valid a fully qulified Url
                 _SRC_Links.Add(tmpURL)
             Else
@@ -633,7 +630,7 @@ Public Class WebPage
     End Sub
 
     'This subroutine obtains the file name extension of a path.
-    Public Function GetFileExtention(ByVal path As String) As String
+    Public Function GetFileExtension(ByVal path As String) As String
         ' The result keeps the dot and everything after the last one: "img/logo.png" gives ".png",
         ' "page.php?a=1" gives ".php?a=1", and no dot gives Nothing.
         Dim pointer As Integer = path.LastIndexOf(".")
