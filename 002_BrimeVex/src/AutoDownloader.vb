@@ -420,9 +420,9 @@ Public Class AutoDownloader
                 ps.Link_Label = Me.ACLlabels(i).ToString
 
                 If ClipAsRTF = True Then
-                    ps.Extention = ".rtf"
+                    ps.Extension = ".rtf"
                 Else
-                    ps.Extention = ".htm"
+                    ps.Extension = ".htm"
                 End If
 
                 ps.ArticleTitle = Me.ACLlabels(i).ToString

@@ -101,7 +101,7 @@ Partial Public Class Form1
 
         If Not KeyWord Is Nothing Then ps.Key_Word = KeyWord
 
-        ps.Extention = ext
+        ps.Extension = ext
         fPath = ps(PathSolver.Auto_Action.AutoClip, TheSite)
 
         Debug.WriteLine("FilePath for clipped article: " & fPath)

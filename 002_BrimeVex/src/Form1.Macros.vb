@@ -644,7 +644,7 @@ ConfirmSelection:
         Me.ps.Key_Word = Me.KeyWord
         Me.ps.Link_Label = Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(0).Text
         Me.ps.OriginalFileName = System.IO.Path.GetFileName(Me.LExplorer.ListViewACL.SelectedItems(0).SubItems(1).Text)
-        If Me.LExplorer.RB_RTF.Checked Then Me.ps.Extention = ".rtf" Else Me.ps.Extention = ".htm"
+        If Me.LExplorer.RB_RTF.Checked Then Me.ps.Extension = ".rtf" Else Me.ps.Extension = ".htm"
 
         MsgBox(Me.ps(PathSolver.Auto_Action.AutoClip, Me.TheSite))
     End Sub

@@ -88,7 +88,7 @@ Public Class PathSolver
         End Set
     End Property
 
-    Public Property Extention() As String
+    Public Property Extension() As String
         Get
             Return ext
         End Get
@@ -119,7 +119,7 @@ Public Class PathSolver
                 End Try
             End If
             ' FileNamer must run before ext is read: for downloads and explorer saves it
-            ' overwrites ext from the original name, while clips keep ext from Extention or from
+            ' overwrites ext from the original name, while clips keep ext from Extension or from
             ' an earlier call on this instance.
             If autoAction = Auto_Action.AutoClip Then
                 nm = FileNamer(autoAction, st, art, llb, kwd)

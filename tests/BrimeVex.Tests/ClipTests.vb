@@ -190,7 +190,7 @@ Public Class ClipTests
         Dim ps As New PathSolver
         ps.Key_Word = "kw"
         ps.Link_Label = "A/B\C"
-        ps.Extention = ".rtf"
+        ps.Extension = ".rtf"
         ps.OriginalFileName = "pic.jpg"
         Dim dir As String = Path.Combine(top, "kw") & Sep
 
