@@ -416,7 +416,7 @@ Public Class AutoDownloader
             For i = 0 To ACLlinks.Count - 1
                 '*******Set PathSolver Parameters*******
                 ps.OriginalFileName = System.IO.Path.GetFileName(Me.ACLlinks(i).ToString)
-                ps.WebPageTiTle = ACLSiteTitle(i).ToString
+                ps.WebPageTitle = ACLSiteTitle(i).ToString
                 ps.Link_Label = Me.ACLlabels(i).ToString
 
                 If ClipAsRTF = True Then
@@ -548,7 +548,7 @@ Public Class AutoDownloader
 
         If ac = False Then
             ps.OriginalFileName = System.IO.Path.GetFileName(newFile)
-            ps.WebPageTiTle = AEXSiteTitle(ref).ToString
+            ps.WebPageTitle = AEXSiteTitle(ref).ToString
             ps.Link_Label = Me.AEXlabels(ref).ToString
             ps.ArticleTitle = Me.AEXlabels(ref).ToString
             ps.Key_Word = mainForm.KeyWord
@@ -595,7 +595,7 @@ Public Class AutoDownloader
             For i = 0 To ADLlinks.Count - 1 'since the LVrow pointer is on the last row
                 '*******Set PathSolver Parameters*******
                 ps.OriginalFileName = System.IO.Path.GetFileName(Me.ADLlinks(i).ToString)
-                ps.WebPageTiTle = CType(ADLSiteTitle(i), String)
+                ps.WebPageTitle = CType(ADLSiteTitle(i), String)
                 ps.Link_Label = Me.ADLlabels(i).ToString
                 ps.ArticleTitle = Me.ADLlabels(i).ToString
                 ps.Key_Word = mainForm.KeyWord

@@ -21,7 +21,7 @@ Public Class PathSolver
     Dim ofn As String = Nothing
     Dim art As String = Nothing
     Dim ext As String = Nothing
-    Public WebPageTiTle As String
+    Public WebPageTitle As String
 
     Public Property Link_Label() As String
         Get
@@ -32,15 +32,15 @@ Public Class PathSolver
             End If
         End Get
         Set(ByVal Value As String)
-            ' And binds tighter than Or, so WebPageTiTle replaces the value when it starts with
+            ' And binds tighter than Or, so WebPageTitle replaces the value when it starts with
             ' either exact http prefix, or when it starts with NEXT or Next and is under 8
             ' characters, e.g. "Next >>" (7) but not "Next page" (9). A Nothing value throws.
             If Value.StartsWith("http://") Or Value.StartsWith("HTTP://") Or _
             (Value.StartsWith("NEXT") Or Value.StartsWith("Next")) And Value.Length < 8 Then
-                Debug.WriteLine("WebPage received at PathSolver: " & WebPageTiTle)
-                ' WebPageTiTle must be set before this setter runs; if it is Nothing, the getter
+                Debug.WriteLine("WebPage received at PathSolver: " & WebPageTitle)
+                ' WebPageTitle must be set before this setter runs; if it is Nothing, the getter
                 ' falls back to "LinkLabel".
-                llb = WebPageTiTle
+                llb = WebPageTitle
             Else
                 llb = Value
             End If
